@@ -1,0 +1,152 @@
+Option Strict Off
+Option Explicit On
+
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.ReportSource
+Imports CrystalDecisions.Shared
+Imports System
+Imports System.ComponentModel
+
+Namespace NormeZa
+Partial Public Class cyrAlmacen
+    Inherits ReportClass
+    
+    Public Sub New()
+        MyBase.New
+    End Sub
+    
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrAlmacen.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "NormeZa.cyrAlmacen.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+    
+    <BrowsableAttribute(false),  _
+     DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public ReadOnly Property Section1() As Section
+        Get
+            Return Me.ReportDefinition.Sections(0)
+        End Get
+    End Property
+    
+    <BrowsableAttribute(false),  _
+     DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public ReadOnly Property Section2() As Section
+        Get
+            Return Me.ReportDefinition.Sections(1)
+        End Get
+    End Property
+    
+    <BrowsableAttribute(false),  _
+     DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public ReadOnly Property Section3() As Section
+        Get
+            Return Me.ReportDefinition.Sections(2)
+        End Get
+    End Property
+    
+    <BrowsableAttribute(false),  _
+     DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public ReadOnly Property Section4() As Section
+        Get
+            Return Me.ReportDefinition.Sections(3)
+        End Get
+    End Property
+    
+    <BrowsableAttribute(false),  _
+     DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public ReadOnly Property Section5() As Section
+        Get
+            Return Me.ReportDefinition.Sections(4)
+        End Get
+    End Property
+    
+    <BrowsableAttribute(false),  _
+     DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)>  _
+    Public ReadOnly Property Parameter_NombreEmpresa() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(0)
+        End Get
+    End Property
+End Class
+End Namespace
+
+Namespace NormeZa
+<Global.System.Drawing.ToolboxBitmapAttribute(GetType(CrystalDecisions.Shared.ExportOptions),"report.bmp")>  _
+Public Class CachedcyrAlmacen
+    Inherits Component
+    Implements ICachedReport
+    
+    Public Sub New()
+        MyBase.New
+    End Sub
+    
+    Public Overridable Property IsCacheable() As Boolean  _
+            Implements ICachedReport.IsCacheable
+        Get
+            Return true
+        End Get
+        Set
+			' Do nothing
+        End Set
+    End Property
+    
+    Public Overridable Property ShareDBLogonInfo() As Boolean  _
+            Implements ICachedReport.ShareDBLogonInfo
+        Get
+            Return false
+        End Get
+        Set
+			' Do nothing
+        End Set
+    End Property
+    
+    Public Overridable Property CacheTimeOut() As TimeSpan  _
+            Implements ICachedReport.CacheTimeOut
+        Get
+            Return CachedReportConstants.DEFAULT_TIMEOUT
+        End Get
+        Set
+			' Do nothing
+        End Set
+    End Property
+    
+    Public Overridable Function CreateReport() As ReportDocument  _
+            Implements ICachedReport.CreateReport
+        Dim report As cyrAlmacen = New cyrAlmacen
+        report.Site = Me.Site
+        Return report
+    End Function
+    
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String  _
+            Implements ICachedReport.GetCustomizedCacheKey
+        Dim key As String = Nothing
+        'The default cache key is produced internally by CrystalReportSource.
+        'To override the default cache key, return a customized string from 
+        'this function - but you should only do this if CrystalReportSource's 
+        'default caching doesn't suit your needs. 
+        Return key
+    End Function
+End Class
+End Namespace

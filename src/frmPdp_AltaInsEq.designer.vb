@@ -1,0 +1,73 @@
+Namespace NormeZa
+Partial Class frmPdp_AltaInsEq
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents picIns As System.Windows.Forms.PictureBox
+    Friend WithEvents cmbIns As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtGpo As System.Windows.Forms.TextBox
+    Friend WithEvents txtPrv As ControlTextBoxString.clase_TextBoxString
+    Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents fraSel As System.Windows.Forms.GroupBox
+    Friend WithEvents lblGpo As System.Windows.Forms.Label
+    Friend WithEvents grdSel As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Cve As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desc As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents cmnuConGpo As System.Windows.Forms.ContextMenu
+    Friend WithEvents cmnuGpo As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuIns As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConIns As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAltGpo As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuSel As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuAltSel As System.Windows.Forms.MenuItem
+    Friend WithEvents lblIva As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtIva As System.Windows.Forms.TextBox
+    Friend WithEvents cmnuIva As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConIva As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAsigIns As System.Windows.Forms.MenuItem
+    Friend WithEvents chkTabla As System.Windows.Forms.CheckBox
+    Friend WithEvents txtIesp As System.Windows.Forms.TextBox
+    Friend WithEvents lblIesp As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents cmsTablaIesp As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarTablaDeIespToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AltaDeTablaDeIespToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents fraInsBas As System.Windows.Forms.GroupBox
+    Friend WithEvents lblInsBas As System.Windows.Forms.Label
+    Friend WithEvents txtInsBas As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents NuevoToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GuardarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CortarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConsultarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SelecciónToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImagenToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FotoStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents txtUpc As System.Windows.Forms.TextBox
+End Class
+End Namespace

@@ -1,0 +1,71 @@
+Namespace NormeZa
+Partial Class frmPdp_Recetario
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtGpo As System.Windows.Forms.TextBox
+    Friend WithEvents txtSel As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmnuSel As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuSel As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuGpo As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuGpo As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuIns As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuIns As System.Windows.Forms.MenuItem
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents mnuBas As System.Windows.Forms.MenuItem
+    Friend WithEvents CostoUnitario As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents CtoMp As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents CtoMo As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Ctoeq As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents CtoDir As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents MandoInt As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents UsoHer As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Indirectos As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents chkReceta As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbSigno As System.Windows.Forms.ComboBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents cmbPorCto As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cmbTip As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents grdCdx As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle2 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Insumo As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Descripcion As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Volumen As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Unidad As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PrecioAnalisis As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Desperdicio As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Extension As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DataGridTableStyle3 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents InsumoB As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents DescripcionB As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Volúmen As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents UnidadB As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PrecioAnalisisB As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents ExtensionB As NormeZa.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents grdCdxBas As System.Windows.Forms.DataGrid
+    Friend WithEvents picRec As System.Windows.Forms.PictureBox
+    Friend WithEvents picBas As System.Windows.Forms.PictureBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblRec As System.Windows.Forms.Label
+    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents NuevoToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents InsertarToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImprimirToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Imprimir2ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CreaToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents chkExh As System.Windows.Forms.CheckBox
+End Class
+End Namespace
