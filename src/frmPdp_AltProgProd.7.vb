@@ -6,58 +6,6 @@ Partial Public Class frmPdp_AltProgProd
 
     Inherits System.Windows.Forms.Form
 
-#Region " Variables "
-    Dim cnnBDOpeCve As SqlConnection
-    Dim davRef As DataView
-
-    'para Determinar las Claves del ProgProd 
-    Dim dapCve As SqlDataAdapter
-    Dim dasCve As DataSet
-    Dim davCve As DataView
-    Dim datCve As DataTable
-    Dim strCve As String
-
-    Dim davCdxIns As DataView
-
-    Dim intI As Integer
-    Dim strClave As String
-    Dim intMax As Integer
-    Dim decCan As Decimal
-    Dim decUni As Decimal
-    Dim decTotIva As Decimal
-    Dim decTotTot As Decimal
-    Dim strTxt As String
-    Dim intFolio As Integer
-    Dim intJ As Integer
-    Dim intK As Integer
-    Dim strDirUti As String
-    Dim strLinea As String
-    Dim strPF As String
-    Dim strCveRef As String
-    Dim strNomRef As String
-    Dim strCveRefX As String
-    Dim strCveRec As String
-    Dim strCveAlm As String
-    Dim intKont As Integer
-    Dim intCve As Integer
-    Dim decTot As Decimal
-    Dim proProc As Process
-    Dim strArch As String
-#End Region
-
-    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
-    Friend WithEvents dtpFec As System.Windows.Forms.DateTimePicker
-    Friend WithEvents txtCan As System.Windows.Forms.TextBox
-    Friend WithEvents txtUni As System.Windows.Forms.TextBox
-    Friend WithEvents lblTot As System.Windows.Forms.Label
-    Friend WithEvents txtFac As ControlTextBoxString.clase_TextBoxString
-    Friend WithEvents lblReg As System.Windows.Forms.Label
-    Friend WithEvents lblIva As System.Windows.Forms.Label
-    Friend WithEvents radP As System.Windows.Forms.RadioButton
-    Friend WithEvents txtRec As System.Windows.Forms.TextBox
-    Friend WithEvents txtTipRec As System.Windows.Forms.TextBox
-    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
-
     ''' <summary>
     ''' Totals the file first, so each key is posted once with its summed quantity and amount.
     ''' davRef must hold the recipe and warehouse rows before the loop below reads them.

@@ -162,12 +162,6 @@ Partial Public Class frmPdp_AltaBas
     ''' </summary>
     Dim strPathDocs As String = Mid(CurDir(), 1, 2) + "\SierraDocs"
     Dim RegCarpeta As CARPETA
-    Private Structure CARPETA
-        Dim ru As String
-        Dim rdu As String
-        Dim cantidad As Double
-        Dim importe As Double
-    End Structure
 
     Dim intSel As Integer
     Dim strLinea As String

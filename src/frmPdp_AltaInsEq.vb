@@ -209,19 +209,6 @@ Partial Public Class frmPdp_AltaInsEq
     Dim strTipDat As String = "00"
 
 
-    'Para guardar de forma temporal el estado de la barra de herramientas do click al botón
-    Enum CARPETA
-        ANTERIOR
-        SIGUIENTE
-        NUEVO
-        CONSULTA
-        ACTUALIZACION
-        SELECCION
-        FOTO
-    End Enum
-    ''' <summary>
-    ''' Until a button sets it, this holds the default 0, which is ANTERIOR and not a neutral value.
-    ''' </summary>
     Dim RegCarpeta As CARPETA 'Para identificar la selección do click en cada botón
 
     'Variables para la importación de archivo de texto

@@ -150,6 +150,7 @@ Partial Public Class frmPdp_CuantificarProgProd
     End Sub
 
     Private Sub Cargar_Cdx()                                                    'Carga los inusos que se van a traspasar
+        Dim drvw As DataRowView
         ' intTip 0 fills the N table for the "P" document, and 1 fills the R table for the "G"
         ' document. Each pass keeps its own dataset.
         Select Case intTip

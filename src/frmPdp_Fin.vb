@@ -6,6 +6,10 @@ Public Class frmPdp_Fin
 
     Dim intI As Integer = 0
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub frmCom_Fin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Timer1.Enabled = True
     End Sub

@@ -1,7 +1,6 @@
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports System.Drawing.Printing
-Imports System.Drawing.Printing.PaperKind
 Imports System.Drawing.Printing.PrinterSettings
 Imports System.Text
 Imports System.Text.Encoding

@@ -1,0 +1,34 @@
+' Each form that is in the build is constructed under Xvfb and found with its controls.
+Public Class FormTests
+    Private Shared Sub Construye(ByVal frm As Form, ByVal ParamArray strControles() As String)
+        Try
+            For Each strNombre As String In strControles
+                Assert.True(frm.Controls.Find(strNombre, True).Length = 1, strNombre & " not found in " & frm.Name)
+            Next
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Forms_in_the_build_construct_with_their_controls()
+        Construye(New frmPdp_Fin, "PicJalsanix", "PicLogo", "Label3")
+        Construye(New frmPdp_MsgConecSql, "lblStatus")
+        Construye(New frmPdp_Recetario, "txtNombre", "grdIns", "txtIns")
+        Construye(New frmPdp_TablaRef, "grdRef", "grdRec", "grdAlm")
+    End Sub
+
+    <Fact>
+    Public Sub MaxImg_shows_the_chosen_image()
+        modImagen = New Bitmap(8, 8)
+        modstrImagen = "Pastel"
+        Dim frm As New frmPdp_MaxImg
+        Try
+            frm.Show()
+            Assert.Same(modImagen, frm.picImg.Image)
+            Assert.Contains("Pastel", frm.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+End Class
