@@ -4,7 +4,7 @@ Namespace NormeZa
 Partial Public Class frmPdp_AltProgProd
 	Inherits System.Windows.Forms.Form
 
-	Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicLogo.Click
 		Respuesta = MessageBox.Show("Este proceso actualiza la descripción de la receta" & Chr(13) & "en todos los programas de producción." & Chr(13) & "Confirmar...", "Actualización...", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2)
 		If Respuesta = vbYes Then
 			Cursor.Current = Cursors.WaitCursor

@@ -181,7 +181,7 @@ Partial Public Class frmPdp_CuantificarProgProd
             Me.Close()
         End If
     End Sub
-    Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.DoubleClick
         If grdCdx.CurrentRowIndex <> -1 Then
 
             grdCdx.Select(grdCdx.CurrentRowIndex)
