@@ -1,4 +1,6 @@
 ' Each form that is in the build is constructed under Xvfb and found with its controls.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class FormTests
     Private Shared Sub Construye(ByVal frm As Form, ByVal ParamArray strControles() As String)
         Try
@@ -16,6 +18,11 @@ Public Class FormTests
         Construye(New frmPdp_MsgConecSql, "lblStatus")
         Construye(New frmPdp_Recetario, "txtNombre", "grdIns", "txtIns")
         Construye(New frmPdp_TablaRef, "grdRef", "grdRec", "grdAlm")
+        Construye(New frmPdp_ConsultarProgProd, "grdDoc", "grdCdx", "txtFactura")
+        Construye(New frmPdp_ConsultarAnalProgProd, "grdDoc", "grdCdx", "txtFactura")
+        Construye(New frmPdp_ManBorProgProd, "grdCdx", "txtFac")
+        Construye(New frmPdp_ConsultarPlus, "grdIns")
+        Construye(New frmPdp_ImpReportes, "CrystalReportViewer1")
     End Sub
 
     <Fact>
