@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 
 Namespace NormeZa
 ''' <summary>

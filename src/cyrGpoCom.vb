@@ -1,10 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.ReportSource
-Imports CrystalDecisions.Shared
-
 Namespace NormeZa
 ''' <summary>
 ''' Typed wrapper over the embedded cyrGpoCom.rpt (frmPdp_ImpReportes, modRep 4, mintTipRep 0), reaching five

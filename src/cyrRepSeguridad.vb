@@ -1,10 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.ReportSource
-Imports CrystalDecisions.Shared
-
 Namespace NormeZa
 ''' <summary>
 ''' Typed wrapper over the embedded cyrRepSeguridad.rpt (frmPdp_ImpReportes, modRep 90), reaching five

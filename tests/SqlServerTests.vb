@@ -1,7 +1,6 @@
 ' Tests of the SQL Server stand-in (stubs/SqlServer) through System.Data.SqlClient, as the program uses it.
 ' The stand-in must be running over MariaDB (port NZ_SQL_PORT, default 14330), as .ci/run starts it.
 ' Each run works in a database of its own, created from src/BD/BDOpe.sql at its first login.
-Imports System.Data.SqlClient
 
 Public Class SqlServerTests
     Private Shared ReadOnly strBase As String = "BDOpe_" & Now.ToString("HHmmssfff") & "_2026"

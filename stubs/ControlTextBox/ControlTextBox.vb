@@ -1,6 +1,5 @@
 ' Stand-in for the maker's TextBox control libraries, which can't be had: TextBoxes that accept
 ' text, decimal numbers and whole numbers as their names say. Only what the program uses.
-Imports System.Windows.Forms
 
 Namespace ControlTextBoxString
     ''' <summary>A TextBox for text: every character is accepted.</summary>

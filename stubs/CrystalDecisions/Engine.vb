@@ -2,9 +2,6 @@
 ' engine. A report here is its name (ResourceName, or the layout file given to Load), its
 ' parameter values and its data table; no .rpt layout is read or rendered. CrystalReportViewer
 ' shows that content and PrintToPrinter writes it to a text file (ArchivoImpresion).
-Imports System.Collections.Specialized
-Imports System.IO
-Imports System.Text
 
 Namespace CrystalDecisions.CrystalReports.Engine
 

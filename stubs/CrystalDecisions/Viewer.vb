@@ -1,7 +1,6 @@
 ' Stand-in for the Crystal Reports viewer (CrystalDecisions.Windows.Forms): not the real viewer.
 ' It shows the report it is given as text and a grid: txtReporte holds the report's name and one
 ' "name: value" line per parameter, grdDatos shows the rows and columns of its data source.
-Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace CrystalDecisions.Windows.Forms
 

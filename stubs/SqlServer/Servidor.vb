@@ -2,9 +2,6 @@
 ' PRELOGIN, LOGIN7, SQL batches, RPC (sp_executesql and named procedures) and attention, and hands every
 ' statement to MariaDB through MySqlConnector, one MariaDB database per SQL Server database name.
 ' Usage: mono SqlServer.exe 14330   (MariaDB from NZ_MARIADB_HOST/PORT/USER/PASSWORD, schema scripts from NZ_BD_DIR)
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 
 Module Servidor
     Friend ReadOnly Cp1252 As Encoding = Encoding.GetEncoding(1252)
@@ -48,6 +45,7 @@ Module Servidor
         b.UserID = Env("NZ_MARIADB_USER", "normeza")
         b.Password = Env("NZ_MARIADB_PASSWORD", "normeza")
         b.SslMode = MySqlSslMode.None
+        b.GuidFormat = MySqlGuidFormat.None
         If strBase <> "" Then b.Database = strBase
         Return b.ConnectionString
     End Function
