@@ -412,6 +412,7 @@ Private Sub Exhibe_Factura()
         If radD.Checked Then        ' En dolares
             ' Totals are computed after the conversion so that they are in the chosen currency.
             Convierte_a_Dolares()
+            decCtoPdp = decCtoPdp / decTca
         End If
         '
         Calcula_total()

@@ -606,7 +606,7 @@ Public Class frmPdp_ConsultarPlus
         mPlu = intPlu
 
         'inserta solo primer renglón porque se inicializa en 0
-        If grdIns.CurrentRowIndex <> -1 Then
+        If grdIns.CurrentRowIndex <> -1 AndAlso davIns.Count > 0 Then
             grdIns.CurrentRowIndex = 0
             grdIns.Select(grdIns.CurrentRowIndex)
         End If

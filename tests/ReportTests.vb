@@ -101,12 +101,12 @@ Public Class ReportTests
         modExh = 0
         Dim frm As New frmPdp_ImpReportes
         Try
-            frm.Show()
+            Assert.Empty(Responde(Sub() frm.ShowDialog()))
             Dim strImpreso As String = IO.File.ReadAllText(strArchivo)
             Assert.Contains("RecetaCP2.rpt", strImpreso)
             Assert.Contains("NombreEmpresa: COCINA IMPRESA", strImpreso)
             Assert.Contains("02" & vbTab & "LACTEOS", strImpreso)
-            Assert.True(frm.IsDisposed)
+            Assert.False(frm.Visible)
         Finally
             frm.Dispose()
         End Try
