@@ -42,7 +42,7 @@ Public Class AgrupacionesTests
             Assert.Equal(4D, CDec(rag.Rows(0)("aCan")))
             Assert.Equal(2.5D, CDec(rag.Rows(1)("aCan")))
             frm.grdRag.CurrentRowIndex = 1
-            Responde(Sub() Evento(frm.grdRag, "OnDoubleClick"), Boton("Yes"))
+            Assert.Single(Responde(Sub() Evento(frm.grdRag, "OnDoubleClick"), Boton("Yes")))
         Finally
             frm.Dispose()
         End Try
@@ -75,7 +75,7 @@ Public Class AgrupacionesTests
         modClaveGpo = "X"
         Dim intCuentas As New List(Of Integer)
         Dim frm As New frmPdp_ConsultarAgrupaciones
-        Responde(Sub() frm.ShowDialog(),
+        Assert.Single(Responde(Sub() frm.ShowDialog(),
                  Sub(f)
                      Dim davAgr = CType(frm.grdAgr.DataSource, DataView)
                      intCuentas.Add(davAgr.Count)
@@ -87,12 +87,12 @@ Public Class AgrupacionesTests
                      frm.txtNombre.Text = ""
                      frm.grdAgr.CurrentRowIndex = Fila(davAgr, "BANQUETE")
                      Evento(frm.grdAgr, "OnDoubleClick")
-                 End Sub)
+                 End Sub))
         frm.Dispose()
         Assert.Equal({2, 2, 1}, intCuentas.ToArray())
         Assert.Equal("BANQUETE", modClaveGpo)
         frm = New frmPdp_ConsultarAgrupaciones
-        Responde(Sub() frm.ShowDialog())
+        Assert.Single(Responde(Sub() frm.ShowDialog()))
         frm.Dispose()
         Assert.Equal("", modClaveGpo)
     End Sub
@@ -104,7 +104,7 @@ Public Class AgrupacionesTests
         modTipIns = 1
         Dim strClaves As New List(Of String)
         Dim frm As New frmPdp_ConsultaInsumos
-        Responde(Sub() frm.ShowDialog(),
+        Assert.Single(Responde(Sub() frm.ShowDialog(),
                  Sub(f)
                      Dim dav = CType(frm.grdIns.DataSource, DataView)
                      strClaves.Add(String.Join(",", dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aCve")).Trim)))
@@ -112,17 +112,17 @@ Public Class AgrupacionesTests
                      strClaves.Add(String.Join(",", dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aCve")).Trim)))
                      frm.grdIns.CurrentRowIndex = 0
                      frm.InsertarToolStripButton.PerformClick()
-                 End Sub)
+                 End Sub))
         frm.Dispose()
         modTipIns = 0
         Assert.Equal({"200201,200202", "200202"}, strClaves.ToArray())
         Assert.Equal("200202", modClaveIns)
         frm = New frmPdp_ConsultaInsumos
-        Responde(Sub() frm.ShowDialog(),
+        Assert.Single(Responde(Sub() frm.ShowDialog(),
                  Sub(f)
                      strClaves.Add(CStr(Fila(CType(frm.grdIns.DataSource, DataView), "100201") <> -1))
                      frm.Close()
-                 End Sub)
+                 End Sub))
         frm.Dispose()
         Assert.Equal("True", strClaves(2))
         Assert.Equal("", modClaveIns)
@@ -136,7 +136,7 @@ Public Class AgrupacionesTests
         modVecSel = "0100000000" & StrDup(90, "0")
         Dim strVistos As New List(Of String)
         Dim frm As New frmPdp_AsignarSel
-        Responde(Sub() frm.ShowDialog(),
+        Assert.Single(Responde(Sub() frm.ShowDialog(),
                  Sub(f)
                      Dim dav = CType(frm.grdSel.DataSource, DataView)
                      strVistos.Add(frm.lblIns.Text)
@@ -146,7 +146,7 @@ Public Class AgrupacionesTests
                      frm.grdSel.CurrentRowIndex = Fila(dav, "003")
                      Evento(frm.grdSel, "OnDoubleClick")
                      frm.GuardarToolStripButton.PerformClick()
-                 End Sub)
+                 End Sub))
         frm.Dispose()
         Assert.Equal({"100201  HARINA", "001,002X,003"}, strVistos.ToArray())
         Assert.Equal("0010000000", Mid(modVecSel, 1, 10))
