@@ -1177,6 +1177,7 @@ Private Sub Procesa_grid()
     Ejecuta_Filtro()    ' obtiene el filtro
     grdDoc.DataSource = davDoc
     davDoc.RowFilter = strFiltro
+    grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
     modStrFiltro = strFiltro        ' se usa en reportes
 End Sub
 '

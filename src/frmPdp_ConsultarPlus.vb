@@ -322,6 +322,7 @@ Public Class frmPdp_ConsultarPlus
 
         Ejecuta_Proceso()
 
+        grdIns.DataSource = Nothing
         grdIns.DataSource = davIns
 
         lblReg.Text = davIns.Count.ToString

@@ -799,6 +799,7 @@ Partial Public Class frmPdp_ConsultarProgProd
         Ejecuta_Filtro()
         grdDoc.DataSource = davDoc
         davDoc.RowFilter = strFiltro
+        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
         ' Saved in modStrFiltro so the report form can apply the same filter.
         modStrFiltro = strFiltro
     End Sub

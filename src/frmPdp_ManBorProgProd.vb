@@ -1054,6 +1054,7 @@ Public Class frmPdp_ManBorProgProd
         Ejecuta_Filtro() ' Prepara el filtro
         grdDoc.DataSource = davDoc 'Asigna la tabla de forma temporal antes de aplicar el filtro del datagrid
         davDoc.RowFilter = strFiltro
+        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
         modStrFiltro = strFiltro
     End Sub
     ''' <summary>

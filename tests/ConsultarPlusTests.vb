@@ -74,7 +74,10 @@ Public Class ConsultarPlusTests
             frm.txtNombre.Text = "CAFE"
             Assert.Equal(New String() {"735", "73501", "73502"}, Plus(frm))
             Assert.Equal("2", frm.lblPlu.Text)
+            frm.txtNombre.Text = "CAFEZ"        ' matches nothing
+            Assert.Empty(Plus(frm))
             frm.txtNombre.Text = ""
+            Assert.Equal(Plus(frm).Count, frm.grdIns.VisibleRowCount)
             frm.radC1.Checked = True        ' levels only
             Assert.Equal(New String() {"7", "73", "735"}, Plus(frm))
             Assert.Equal("0", frm.lblPlu.Text)
