@@ -23,6 +23,13 @@ Public Class FormTests
         Construye(New frmPdp_ManBorProgProd, "grdCdx", "txtFac")
         Construye(New frmPdp_ConsultarPlus, "grdIns")
         Construye(New frmPdp_ImpReportes, "CrystalReportViewer1")
+        Construye(New frmPdp_Acceso, "txtClave", "txtPassword", "btnAceptar")
+        Construye(New frmPdp_AnoOperacion, "cboAno", "btnAceptar")
+        Construye(New frmPdp_Splash, "lblVer")
+        Construye(New frmPdp_AcercaDe, "lblVersion", "lblEmpresa", "lblCnx")
+        Construye(New frmPdp_CerrarSesion, "btnSi", "btnNo")
+        Construye(New frmPdp_ConsultarSeguridad, "grdSeg", "dtpFechaIni", "dtpFechaFin")
+        Construye(New frmPdp_BorrarSeguridad, "dtpFecha")
     End Sub
 
     <Fact>
