@@ -510,7 +510,7 @@ Partial Public Class frmPdp_CuantificarProgProd
                         strClaveIns = CStr(dr3.Item("aIns"))
                         dr3("aCan") = dr3.Item("aCanC")
                         dr3("aUan") = dr3.Item("aUco")
-                        dr3("aUni") = dr3.Item("aPco")
+                        dr3("aUnit") = dr3.Item("aPco")
                     Catch ex As Exception
                     End Try
                 Catch ex As System.Exception

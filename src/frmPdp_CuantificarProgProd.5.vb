@@ -522,6 +522,7 @@ Partial Public Class frmPdp_CuantificarProgProd
         Ejecuta_Filtro()
         grdDoc.DataSource = davDoc
         davDoc.RowFilter = strFiltro
+        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
         modStrFiltro = strFiltro
     End Sub
 

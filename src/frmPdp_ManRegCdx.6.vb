@@ -175,6 +175,7 @@ Partial Public Class frmPdp_ManRegCdx
         '--------------------------------------------------- APLICA EL FILTRO
 
         davDoc.RowFilter = strFiltro
+        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
 
         ' The applied filter is kept in modStrFiltro for use outside this form.
         modStrFiltro = strFiltro

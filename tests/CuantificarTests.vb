@@ -1,0 +1,87 @@
+' frmPdp_CuantificarProgProd, frmPdp_ManRegCdx and frmPdp_ConsultarDocs: quantifying the inputs of a
+' production programme, printing them, registering the programme in the stock card as a transfer
+' between warehouses, and browsing and printing the transfer documents.
+Public Class CuantificarTests
+    ' Programme 2026000101 (client CP001): 10 soups 509101. The soup takes 0.2 kg of flour 100001
+    ' with 5 % waste, 0.01 kg of salt 100003 and 0.5 of the basic 400001 (red sauce, yield 2), which
+    ' takes 4 kg of tomato 100002 and 0.1 kg of salt. Purchase units: flour sack of 50 kg at 500,
+    ' tomato box of 20 kg at 200, salt bag of 1 kg at 10; every analysis price is 10 a kg.
+    Private Shared Sub Siembra()
+        Prepara()
+        modAdu = ""
+        mNumSuc = "000"
+        mMesAud = StrDup(12, "0")
+        modStaCnx = "0"
+        modMensaje2 = ""
+        Ejecuta(String.Join(";" & vbLf, {
+            "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Rfc, OpeCli_Nom, OpeCli_Dom, OpeCli_Col, OpeCli_Ciu, OpeCli_Cp) " &
+                "VALUES ('CP001', 'HNO010101AAA', 'HOTEL NORTE', 'AV JUAREZ 10', 'CENTRO', 'C01', '64000')",
+            "INSERT INTO OpeAlm VALUES ('002', 'COCINA', '')",
+            Insumo("100001", "HARINA", "BULTO", 500, 50),
+            Insumo("100002", "TOMATE", "CAJA", 200, 20),
+            Insumo("100003", "SAL", "BOLSA", 10, 1),
+            "INSERT INTO OpeBas (OpeBas_Cve, OpeBas_Des, OpeBas_Uni, OpeBas_Fr) VALUES ('400001', 'SALSA ROJA', 'LITRO', 2)",
+            "INSERT INTO OpeRec (OpeRec_Cve, OpeRec_Des, OpeRec_Uni) VALUES ('509101', 'SOPA DE FIDEO', 'PORCION')",
+            "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('509101', '100001', 0.2, 5)",
+            "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('509101', '400001', 0.5, 0)",
+            "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('509101', '100003', 0.01, 0)",
+            "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('400001', '100002', 4, 0)",
+            "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('400001', '100003', 0.1, 0)",
+            "INSERT INTO OpeRef VALUES ('SOPA', 'SOPA DE FIDEO', '509101', '001')",
+            "INSERT INTO OpePdp (OpePdp_Cve, OpePdp_Cli, OpePdp_Fec, OpePdp_Tca, OpePdp_Piv, OpePdp_Iva, OpePdp_Mon, OpePdp_Tiv, " &
+                "OpePdp_Usu, OpePdp_Nom, OpePdp_SubPdp, OpePdp_IvaPdp, OpePdp_RegSta) " &
+                "VALUES ('2026000101', 'CP001', '20260110', 1, 16, 40, '0', '0', '0001', '', 250, 40, '0')",
+            "INSERT INTO OpeMpp (OpeMpp_Cve, OpeMpp_Ins, OpeMpp_Can, OpeMpp_Uni, OpeMpp_Iva, OpeMpp_Txt) VALUES ('2026000101', '509101', 10, 25, 0, '')"}))
+    End Sub
+
+    Private Shared Function Insumo(ByVal strCve As String, ByVal strDes As String, ByVal strUco As String, ByVal decPco As Decimal, ByVal decFco As Decimal) As String
+        Return "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco, OpeIns_Uan, OpeIns_Pco, OpeIns_Pan, OpeIns_Fco) VALUES ('" &
+               strCve & "', '" & strDes & "', '" & strUco & "', 'KG', " & Str(decPco) & ", 10, " & Str(decFco) & ")"
+    End Function
+
+    ''' <summary>The quantified inputs on screen, by input key: quantity and amount.</summary>
+    Private Shared Function Insumos(ByVal grd As DataGrid) As Dictionary(Of String, Decimal())
+        Dim dic As New Dictionary(Of String, Decimal())
+        For Each drv As DataRowView In CType(grd.DataSource, DataView)
+            dic(CStr(drv("aIns")).Trim) = {Math.Round(CDec(drv("aCan")), 4), Math.Round(CDec(drv("aExt")), 2)}
+        Next
+        Return dic
+    End Function
+
+    Private Shared Function AbreCuantificar() As frmPdp_CuantificarProgProd
+        Dim frm As New frmPdp_CuantificarProgProd
+        Assert.Empty(Responde(Sub() frm.Show()))
+        frm.grdDoc.CurrentRowIndex = 0
+        Evento(frm.grdDoc)
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub Quantifying_explodes_recipes_and_nested_basics_into_inputs_converts_and_rounds()
+        Siembra()
+        Dim frm = AbreCuantificar()
+        Try
+            Assert.Equal("000101", frm.txtFac.Text)
+            Assert.Empty(Responde(Sub() frm.CuantificarToolStripButton.PerformClick()))
+            Dim ins = Insumos(frm.grdInsC)
+            Assert.Equal(3, ins.Count)
+            Assert.Equal({2.1D, 21D}, ins("100001"))
+            Assert.Equal({10D, 100D}, ins("100002"))
+            Assert.Equal({0.35D, 3.5D}, ins("100003"))
+            Assert.Equal("124.50", frm.lblCto.Text)
+            Assert.Equal(3, Consulta("SELECT * FROM OpeInc WHERE OpeInc_Pdp = '2026000101'").Rows.Count)
+            frm.chkCom.Checked = True
+            ins = Insumos(frm.grdInsC)
+            Assert.Equal(0.042D, ins("100001")(0))
+            Assert.Equal(0.5D, ins("100002")(0))
+            frm.chkAju.Checked = True
+            ins = Insumos(frm.grdInsC)
+            Assert.Equal({1D, 500D}, ins("100001"))
+            Assert.Equal({1D, 200D}, ins("100002"))
+            Assert.Equal({1D, 10D}, ins("100003"))
+            Assert.Equal("710.00", frm.lblCto.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+End Class
