@@ -14,6 +14,9 @@ Public Class CuantificarTests
         modStaCnx = "0"
         modMensaje2 = ""
         Ejecuta(String.Join(";" & vbLf, {
+            "DELETE OpePdp", "DELETE OpeMpp", "DELETE OpeInc", "DELETE OpeDoc", "DELETE OpeMov", "DELETE OpeCdx", "DELETE OpeRef",
+            "DELETE OpeIns", "DELETE OpeBas", "DELETE OpeRec", "DELETE OpeCli WHERE OpeCli_Cve = 'CP001'", "DELETE OpeAlm WHERE OpeAlm_Clave = '002'",
+            "UPDATE OpeFol SET OpeFol_Tpp = 0",
             "INSERT INTO OpeCli (OpeCli_Cve, OpeCli_Rfc, OpeCli_Nom, OpeCli_Dom, OpeCli_Col, OpeCli_Ciu, OpeCli_Cp) " &
                 "VALUES ('CP001', 'HNO010101AAA', 'HOTEL NORTE', 'AV JUAREZ 10', 'CENTRO', 'C01', '64000')",
             "INSERT INTO OpeAlm VALUES ('002', 'COCINA', '')",
@@ -83,5 +86,79 @@ Public Class CuantificarTests
         Finally
             frm.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>The viewer of the report form that the answer gets: its text and its rows.</summary>
+    Private Shared Function Visor(ByVal frmRep As Form, ByRef strTexto As String) As DataTable
+        Dim tabla As DataTable = Nothing
+        For Each ctl As Control In CType(frmRep, frmPdp_ImpReportes).CrystalReportViewer1.Controls
+            If TypeOf ctl Is TextBox Then strTexto = ctl.Text
+            If TypeOf ctl Is DataGridView Then tabla = CType(CType(ctl, DataGridView).DataSource, DataTable)
+        Next
+        Return tabla
+    End Function
+
+    <Fact>
+    Public Sub Printing_the_quantities_sends_the_programme_inputs_in_purchase_units_adjusted()
+        Siembra()
+        Dim strTexto As String = Nothing
+        Dim tabla As DataTable = Nothing
+        Dim frm = AbreCuantificar()
+        Try
+            Responde(Sub() frm.CuantificarToolStripButton.PerformClick())
+            frm.chkCom.Checked = True
+            frm.chkAju.Checked = True
+            frm.cmbRep.SelectedIndex = 2
+            Responde(Sub() frm.ImprimirToolStripButton.PerformClick(), Sub(f)
+                                                                           tabla = Visor(f, strTexto)
+                                                                           f.Close()
+                                                                       End Sub)
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Contains("cyrCuantInsUniComAju", strTexto)
+        Assert.Contains("Titulo: EN UNIDAD DE COMPRA AJUSTADO", strTexto)
+        Assert.Equal(3, tabla.Rows.Count)
+        Dim fila = tabla.Select("aIns = '100002'")(0)
+        Assert.Equal(0.5D, CDec(fila("aCanC")))
+        Assert.Equal(1D, CDec(fila("aCanA")))
+        Assert.Equal(200D, CDec(fila("aExtA")))
+    End Sub
+
+    <Fact>
+    Public Sub Registering_writes_the_transfer_out_and_in_with_one_folio_and_marks_the_programme()
+        Siembra()
+        Dim frm = AbreCuantificar()
+        Try
+            Responde(Sub() frm.CuantificarToolStripButton.PerformClick())
+            frm.chkCom.Checked = True
+            frm.chkAju.Checked = True
+            frm.txtAlm.Text = "001"
+            frm.txtAld.Text = "002"
+            frm.dtpFecha.Value = New Date(2026, 1, 12)
+            Dim textos = Responde(Sub() frm.GuardarToolStripButton.PerformClick(), Boton("Yes"))
+            Assert.Equal(2, textos.Count)
+            Assert.Contains("Registrada", textos(1))
+            ' Registered: quantifying it again is refused.
+            textos = Responde(Sub() frm.CuantificarToolStripButton.PerformClick())
+            Assert.Contains("Ya fué registrado", textos.Single())
+        Finally
+            frm.Dispose()
+        End Try
+        Dim pdp = Consulta("SELECT * FROM OpePdp WHERE OpePdp_Cve = '2026000101'").Rows(0)
+        Assert.Equal("1", pdp("OpePdp_RegSta"))
+        Assert.Equal("00000001", pdp("OpePdp_RegFol"))
+        Assert.Equal(New Date(2026, 1, 12), CDate(pdp("OpePdp_RegFec")))
+        Dim docs = Consulta("SELECT * FROM OpeDoc ORDER BY OpeDoc_Cve")
+        Assert.Equal({"1200100200000001", "1300200100000001"}, docs.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OpeDoc_Cve")).Trim).ToArray())
+        Assert.Equal({"P", "G"}, docs.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OpeDoc_Tip"))).ToArray())
+        Assert.Equal("00000001", docs.Rows(0)("OpeDoc_Fac"))
+        Assert.Equal(New Date(2026, 1, 12), CDate(docs.Rows(0)("OpeDoc_Fec")))
+        Dim movs = Consulta("SELECT * FROM OpeMov WHERE OpeMov_Cve = '1200100200000001' ORDER BY OpeMov_Ins")
+        Assert.Equal(3, movs.Rows.Count)
+        Assert.Equal({1D, 1D, 1D}, movs.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMov_Can"))).ToArray())
+        Assert.Equal({500D, 200D, 10D}, movs.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMov_Uni"))).ToArray())
+        Assert.Equal("HARINA", CStr(movs.Rows(0)("OpeMov_Txt")).Trim)
+        Assert.Equal(3, Consulta("SELECT * FROM OpeMov WHERE OpeMov_Cve = '1300200100000001'").Rows.Count)
     End Sub
 End Class
