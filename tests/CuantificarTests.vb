@@ -161,4 +161,35 @@ Public Class CuantificarTests
         Assert.Equal("HARINA", CStr(movs.Rows(0)("OpeMov_Txt")).Trim)
         Assert.Equal(3, Consulta("SELECT * FROM OpeMov WHERE OpeMov_Cve = '1300200100000001'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub Stock_card_registers_the_purchase_quantities_once()
+        Siembra()
+        Dim frm As New frmPdp_ManRegCdx
+        Try
+            Assert.Empty(Responde(Sub() frm.Show()))
+            frm.grdDoc.CurrentRowIndex = 0
+            Evento(frm.grdDoc)
+            Assert.Empty(Responde(Sub() frm.CuantificarToolStripButton.PerformClick()))
+            Assert.True(frm.chkCom.Checked)
+            Dim ins = Insumos(frm.grdInsC)
+            Assert.Equal(0.042D, ins("100001")(0))
+            Assert.Equal(0.35D, ins("100003")(0))
+            frm.txtAlm.Text = "001"
+            frm.txtAld.Text = "002"
+            Dim textos = Responde(Sub() frm.GuardarToolStripButton.PerformClick(), Boton("Yes"))
+            Assert.Equal(2, textos.Count)
+            Assert.Contains("Registrada", textos(1))
+            textos = Responde(Sub() frm.GuardarToolStripButton.PerformClick())
+            Assert.Contains("Ya fué registrado", textos.Single())
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Equal("1", Consulta("SELECT OpePdp_RegSta FROM OpePdp WHERE OpePdp_Cve = '2026000101'").Rows(0)(0))
+        Assert.Equal(2, Consulta("SELECT * FROM OpeDoc").Rows.Count)
+        Dim movs = Consulta("SELECT * FROM OpeMov WHERE OpeMov_Cve = '1200100200000001' ORDER BY OpeMov_Ins")
+        Assert.Equal({0.042D, 0.5D, 0.35D}, movs.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMov_Can"))).ToArray())
+        Assert.Equal({500D, 200D, 10D}, movs.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMov_Uni"))).ToArray())
+        Assert.Equal(3, Consulta("SELECT * FROM OpeMov WHERE OpeMov_Cve = '1300200100000001'").Rows.Count)
+    End Sub
 End Class
