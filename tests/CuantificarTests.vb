@@ -192,4 +192,71 @@ Public Class CuantificarTests
         Assert.Equal({500D, 200D, 10D}, movs.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMov_Uni"))).ToArray())
         Assert.Equal(3, Consulta("SELECT * FROM OpeMov WHERE OpeMov_Cve = '1300200100000001'").Rows.Count)
     End Sub
+
+    Private Shared Function Documento(ByVal strCve As String, ByVal strTip As String, ByVal strFol As String, ByVal strAlo As String, ByVal strAld As String, ByVal strFec As String) As String
+        Return "INSERT INTO OpeDoc (OpeDoc_Cve, OpeDoc_Tip, OpeDoc_Fac, OpeDoc_Nom, OpeDoc_Alo, OpeDoc_Ald, OpeDoc_Fec, OpeDoc_Mon, OpeDoc_Iva) " &
+               "VALUES ('" & strCve & "', '" & strTip & "', '" & strFol & "', 'Traspaso Pdp de " & strAlo & " a " & strAld & "', '" & strAlo & "', '" & strAld & "', '" & strFec & "', '0', 0)"
+    End Function
+
+    Private Shared Function Movimiento(ByVal strCve As String, ByVal strIns As String, ByVal decCan As Decimal, ByVal decUni As Decimal) As String
+        Return "INSERT INTO OpeMov (OpeMov_Cve, OpeMov_Ins, OpeMov_Can, OpeMov_Uni, OpeMov_Cto, OpeMov_Iva, OpeMov_Pes, OpeMov_Txt) VALUES ('" &
+               strCve & "', '" & strIns & "', " & Str(decCan) & ", " & Str(decUni) & ", " & Str(decUni) & ", 0, 0, '')"
+    End Function
+
+    <Fact>
+    Public Sub Documents_are_browsed_by_folio_and_reprinted_with_their_movements()
+        Siembra()
+        modVecCom = StrDup(8, "0") & "1" & StrDup(241, "0")
+        Ejecuta(String.Join(";" & vbLf, {
+            Documento("1200100200000001", "P", "00000001", "001", "002", "20260112"), Movimiento("1200100200000001", "100001", 1, 500),
+            Movimiento("1200100200000001", "100002", 2, 200),
+            Documento("1300200100000001", "G", "00000001", "002", "001", "20260112"), Movimiento("1300200100000001", "100001", 1, 500),
+            Movimiento("1300200100000001", "100002", 2, 200),
+            Documento("1200100200000002", "P", "00000002", "001", "002", "20260120"), Movimiento("1200100200000002", "100003", 3, 10)}))
+        Dim strTexto As String = Nothing
+        Dim tabla As DataTable = Nothing
+        Dim frm As New frmPdp_ConsultarDocs
+        Try
+            Assert.Empty(Responde(Sub() frm.Show()))
+            Dim docs = CType(frm.grdDoc.DataSource, DataView)
+            Assert.Equal(3, docs.Count)
+            frm.txtFactura.Text = "00000001"
+            Assert.Equal(2, docs.Count)
+            frm.grdDoc.CurrentRowIndex = Fila(docs, "1200100200000001")
+            Evento(frm.grdDoc)
+            Assert.Equal("2", frm.lblReg.Text)
+            Assert.Equal("900.00", frm.lblTot.Text)
+            Responde(Sub() frm.ImprimirToolStripButton.PerformClick(), Sub(f)
+                                                                           tabla = Visor(f, strTexto)
+                                                                           f.Close()
+                                                                       End Sub)
+            Assert.Contains("cyrDocP", strTexto)
+            Assert.Contains("AlmOdes: ALMACEN GENERAL", strTexto)
+            Assert.Contains("Folio: 00000001", strTexto)
+            Assert.Equal(2, tabla.Rows.Count)
+            frm.txtFactura.Text = ""
+            frm.dtpFechaIni.Value = New Date(2026, 1, 15)
+            Responde(Sub() frm.ImprimirTodosToolStripButton.PerformClick(), Sub(f)
+                                                                                tabla = Visor(f, strTexto)
+                                                                                f.Close()
+                                                                            End Sub)
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Contains("cyrFacPorDoc", strTexto)
+        Assert.Equal("100003", CStr(tabla.Rows.Cast(Of DataRow).Single()("aIns")).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub With_no_documents_printing_says_so()
+        Siembra()
+        Dim frm As New frmPdp_ConsultarDocs
+        Try
+            Assert.Empty(Responde(Sub() frm.Show()))
+            Assert.Equal(0, CType(frm.grdDoc.DataSource, DataView).Count)
+            Assert.Equal("No hay documentos", Responde(Sub() frm.ImprimirToolStripButton.PerformClick()).Single().Split(":"c)(1).Trim)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
 End Class
