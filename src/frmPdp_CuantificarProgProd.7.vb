@@ -117,6 +117,7 @@ Partial Public Class frmPdp_CuantificarProgProd
             dapCompras.UpdateCommand = New SqlClient.SqlCommand(strCompras, cnnBDOpe)
             strDatos = strCompras
             Actualiza_datos()
+            strStaReg = "1"
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try

@@ -139,7 +139,8 @@ Public Class CuantificarTests
             Dim textos = Responde(Sub() frm.GuardarToolStripButton.PerformClick(), Boton("Yes"))
             Assert.Equal(2, textos.Count)
             Assert.Contains("Registrada", textos(1))
-            ' Registered: quantifying it again is refused.
+            ' Registered: registering or quantifying it again is refused.
+            Assert.Contains("Ya fué registrado", Responde(Sub() frm.GuardarToolStripButton.PerformClick()).Single())
             textos = Responde(Sub() frm.CuantificarToolStripButton.PerformClick())
             Assert.Contains("Ya fué registrado", textos.Single())
         Finally
