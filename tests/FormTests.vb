@@ -30,6 +30,18 @@ Public Class FormTests
         Construye(New frmPdp_CerrarSesion, "btnSi", "btnNo")
         Construye(New frmPdp_ConsultarSeguridad, "grdSeg", "dtpFechaIni", "dtpFechaFin")
         Construye(New frmPdp_BorrarSeguridad, "dtpFecha")
+        Construye(New frmPdp_AltaAlmacen, "grdCat", "txtNombre", "txtOpeAlm_Clave", "txtOpeAlm_Cta")
+        Construye(New frmPdp_ConsultaAlmacen, "grdCat", "txtNombre", "lblReg")
+        Construye(New frmPdp_AltaGrupo, "grdCat", "txtOpeGpo_Des")
+        Construye(New frmPdp_ConsultaGrupos, "grdCat")
+        Construye(New frmPdp_AltaSel2, "grdCat", "txtOpeSel_Des")
+        Construye(New frmPdp_ConsultaSelecciones, "grdCat")
+        Construye(New frmPdp_AltaIva, "grdCat", "txtOpeIva_Tasa")
+        Construye(New frmPdp_ConsultarIvas, "grdCat")
+        Construye(New frmPdp_AltaIeps, "grdCat", "txtOpeIesp_Tasa")
+        Construye(New frmPdp_ConsultarIeps, "grdCat")
+        Construye(New frmPdp_AltaClientes, "grdCat", "txtOpeCli_Nom", "txtOpeCli_Dom")
+        Construye(New frmPdp_ConsultaClientes, "grdCat")
     End Sub
 
     <Fact>
