@@ -261,7 +261,7 @@ Partial Public Class frmPdp_MenuPrincipal
             mstrUrl = "http://" & mPswUsr & ":" & mPswDoc & "@" & mSvr
             objStreamReader.Close()
         Catch exc As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then objStreamReader.Close()
         End Try
     End Sub
 

@@ -75,6 +75,7 @@ Partial Public Class frmPdp_MenuPrincipal
     modRep = 0
     modTip = 0
     frmPdp_ConsultarProgProdIns.ShowDialog()
+    modStaRep = 0
     Cursor.Current = Cursors.Default
   End Sub
 
@@ -97,6 +98,7 @@ Partial Public Class frmPdp_MenuPrincipal
     modRep = 0
     modTip = 0
     frmPdp_ConsultarAnalProgProdIns.ShowDialog()
+    modStaRep = 0
     Cursor.Current = Cursors.Default
   End Sub
 

@@ -321,6 +321,76 @@ Partial Public Class frmPdp_MenuPrincipal
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer
 
+    Public Sub New()
+        MyBase.New()
+
+        frmMsgConecSql = New frmPdp_MsgConecSql
+        claExhibeLogo = New claseExhibeLogo
+        claLicMacAdr = New claseMacAdr
+        claLicMacAdrVista = New claseMacAdrVista
+        claLeerSSkey = New claseLeerSSkey
+        frmAcceso = New frmPdp_Acceso
+        frmAnoOperacion = New frmPdp_AnoOperacion
+        frmAcercaDe = New frmPdp_AcercaDe
+        claValFormatoFecha = New claseValidarFormatoFecha
+        InstalaLicencia = New claseInstalaLicencia
+        ActualizaBDope = New dllActualizaBDOpe.claActBDOpe
+        ActualizaSsDat = New dllActualizaSsDat.claActSsDat
+        ActualizaSskey = New dllActualizaSsKey.claActSsKey
+        InstServSierra = New dllInstServSierra.claInstServSierra
+        claVersionAut = New claseVersionAutorizada
+        claValUtiKeyDoc = New claseValidaUtiKeyDoc
+        FuncCls = New EncDecMD5
+        claManUsu = New claseManualUsuario
+        claLic = New claseLicenciamiento
+        claLeerLicmacAdr = New claseLeerLicMacAdr
+        cnnBDOpe = New SqlClient.SqlConnection
+        cnnBDPdv = New SqlClient.SqlConnection
+        cnnBDCnt = New SqlClient.SqlConnection
+        cnnBDSEG = New SqlClient.SqlConnection
+        cnnBDAut = New SqlClient.SqlConnection
+        dapOpe = New SqlClient.SqlDataAdapter
+        dapCnt = New SqlClient.SqlDataAdapter
+        dapPdv = New SqlClient.SqlDataAdapter
+        dapLic = New SqlClient.SqlDataAdapter
+        dapVersion = New SqlClient.SqlDataAdapter
+        dapParametros = New SqlClient.SqlDataAdapter
+        cmdDatos = New SqlClient.SqlCommand
+        cmdOpe = New SqlClient.SqlCommand
+        cmdCnt = New SqlClient.SqlCommand
+        cmdPdv = New SqlClient.SqlCommand
+        cmdLic = New SqlClient.SqlCommand
+        cmdVersion = New SqlClient.SqlCommand
+        cmdParametros = New SqlClient.SqlCommand
+        ' ss.dat and Calc.exe are in the utilities' folder under Program Files.
+        strDirUti = modPathDirUti & "\"
+        strPathDocs = Mid(CurDir(), 1, 2) & "\SierraDocs"
+        ' The OpePrm and CntPrm parameter rows.
+        strClave = "0001"
+        strClaveCnt = "0001"
+        ' Options 1 to 22 are the menu's, 25 to 33 the screens'; 23 lets the user choose the year.
+        intMaxOpc = 33
+        intAA = 23
+        intSegundos = 30
+        strSis = modSistema
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+        ' MenuStrip1 is the menu; the empty legacy MainMenu1 shows nothing, and Mono fails to attach
+        ' it to a form that Load has already closed (every refusal of the licence gate).
+        Menu = Nothing
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     ''' <summary>
     ''' A Windows Forms Timer raises Tick on the UI thread. Tick handlers can touch controls
