@@ -42,6 +42,9 @@ Public Class FormTests
         Construye(New frmPdp_ConsultarIeps, "grdCat")
         Construye(New frmPdp_AltaClientes, "grdCat", "txtOpeCli_Nom", "txtOpeCli_Dom")
         Construye(New frmPdp_ConsultaClientes, "grdCat")
+        Construye(New frmPdp_CuantificarProgProd, "grdDoc", "grdCdx", "grdInsC", "txtAlm")
+        Construye(New frmPdp_ManRegCdx, "grdDoc", "grdInsC", "txtAld")
+        Construye(New frmPdp_ConsultarDocs, "grdDoc", "grdCdx", "txtFactura")
     End Sub
 
     <Fact>
