@@ -1362,8 +1362,8 @@ L0:
         Catch ex As Exception
         Finally
             'Closes the stream.
-            br.Close()
-            fs.Close()
+            If Not br Is Nothing Then br.Close()
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
