@@ -307,7 +307,7 @@ Partial Public Class frmPdp_Recetario
         End If
         Try
             If strNomJpg.Trim <> "" Then
-                imgImagen = Image.FromFile(modPathRecetas & "\" & strNomJpg.Trim)
+                imgImagen = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(modPathRecetas & "\" & strNomJpg.Trim)))
                 pic.Image = imgImagen
             End If
         Catch ex As Exception
