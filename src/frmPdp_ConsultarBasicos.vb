@@ -406,6 +406,7 @@ Public Class frmPdp_ConsultarBasicos
     ''' </summary>
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
+        grdIns.DataSource = Nothing
         grdIns.DataSource = davBas
         lblReg.Text = davBas.Count.ToString
     End Sub

@@ -316,6 +316,7 @@ Partial Public Class frmPdp_Recetario
 
     Private Sub Procesa_grid()
         Call Ejecuta_Proceso()
+        grdIns.DataSource = Nothing
         grdIns.DataSource = davRec
         lblRec.Text = davRec.Count.ToString()
     End Sub

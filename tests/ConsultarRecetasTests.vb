@@ -139,7 +139,9 @@ Public Class ConsultarRecetasTests
         modClaveRec = "X"
         Dim frm = Abre()
         Try
+            frm.txtNombre.Text = "sopaz"        ' matches nothing
             frm.txtNombre.Text = "sopa"
+            Assert.Equal(1, frm.grdIns.VisibleRowCount)
             frm.grdIns.CurrentRowIndex = 0
             Evento(frm.grdIns, "OnDoubleClick")
             Assert.False(frm.Visible)

@@ -45,6 +45,8 @@ Public Class FormTests
         Construye(New frmPdp_CuantificarProgProd, "grdDoc", "grdCdx", "grdInsC", "txtAlm")
         Construye(New frmPdp_ManRegCdx, "grdDoc", "grdInsC", "txtAld")
         Construye(New frmPdp_ConsultarDocs, "grdDoc", "grdCdx", "txtFactura")
+        Construye(New frmPdp_ConsultarRecetas, "grdIns", "txtNombre", "txtIns")
+        Construye(New frmPdp_ConsultarBasicos, "grdIns", "txtNombre", "cmbAnaRes")
     End Sub
 
     <Fact>
