@@ -1,5 +1,5 @@
 Namespace NormeZa
-Public Class frmPdp_AltaInsMo
+Partial Public Class frmPdp_AltaInsMo
     ''' <summary>
     ''' A fixed two-character record so that Len gives the record length for the random-access file.
     ''' </summary>
