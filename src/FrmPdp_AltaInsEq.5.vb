@@ -162,7 +162,7 @@ Partial Public Class frmPdp_AltaInsEq
             End If
             ' Any failure, such as a missing file or a non-image, is ignored and leaves the
             ' picture hidden.
-            imgImagen = Image.FromFile(modPathInsumos & "\" & cmbIns.SelectedItem)
+            imgImagen = Image.FromFile(modPathInsumos & IO.Path.DirectorySeparatorChar & cmbIns.SelectedItem)
 
             picIns.Image = imgImagen
 

@@ -141,7 +141,7 @@ Partial Public Class frmPdp_AltaInsEq
     End Sub
 
     Private Sub txtDes_KeyUp(ByVal sender As Object, ByVal e As _
-    System.Windows.Forms.KeyEventArgs)
+    System.Windows.Forms.KeyEventArgs) Handles txtDes.KeyUp
 
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Proceso_cancelar()

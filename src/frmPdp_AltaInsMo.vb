@@ -233,7 +233,7 @@ Partial Public Class frmPdp_AltaInsMo
         End If
     End Sub
 
-    Private Sub txtDes_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDes_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDes.KeyUp
         If e.KeyCode = 38 Or e.KeyCode = 27 Then
             Proceso_cancelar()
             txtIns.Focus()
@@ -444,6 +444,17 @@ Partial Public Class frmPdp_AltaInsMo
         Exhibe_grid()
         Habilitar_Sel()
         txtGpo.Focus()
+    End Sub
+
+    Private Sub mnuConIva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConIva.Click
+        Dim frmA As New frmPdp_ConsultarIvas
+        frmA.ShowDialog()
+        frmA.Dispose()
+        If modClaveIva <> "" Then
+            txtIva.Text = modClaveIva
+            Leer_Iva()
+        End If
+        txtIva.Focus()
     End Sub
 
     Private Sub Calcular_PrecioAnalisis()
@@ -1246,7 +1257,7 @@ Partial Public Class frmPdp_AltaInsMo
                 imgImagen.Dispose()
             End If
             ' The combo holds only file names; the folder is added here.
-            imgImagen = System.Drawing.Image.FromFile(modPathInsumos + "\" & cmbIns.SelectedItem)
+            imgImagen = System.Drawing.Image.FromFile(modPathInsumos & IO.Path.DirectorySeparatorChar & cmbIns.SelectedItem)
             picIns.Image = imgImagen
             picIns.Show()
         Catch ex As Exception

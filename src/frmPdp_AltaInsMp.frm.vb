@@ -328,7 +328,7 @@ Partial Public Class frmPdp_AltaInsMp
                 picIns.Hide()
                 imgImagen.Dispose()
             End If
-            imgImagen = Image.FromFile(modPathInsumos & "\" & _
+            imgImagen = Image.FromFile(modPathInsumos & IO.Path.DirectorySeparatorChar & _
                 cmbIns.SelectedItem)
             picIns.Image = imgImagen
             picIns.Show()
