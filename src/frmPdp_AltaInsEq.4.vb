@@ -198,7 +198,7 @@ Partial Public Class frmPdp_AltaInsEq
                 strDatos = strIns
                 Actualiza_datos()
                 strTipo = "M"
-                strActividad = "Modificación: Insumo materia prima, " & strClave & ", " & txtDes.Text.Trim
+                strActividad = "Modificación: Insumo equipo, " & strClave & ", " & txtDes.Text.Trim
                 Registra_seguridad()
                 Beep()
             Else
@@ -275,7 +275,7 @@ Partial Public Class frmPdp_AltaInsEq
                 cnnBDOpe.Close()
                 cnnBDOpe.Dispose()
                 strTipo = "A"
-                strActividad = "Alta: Insumo materia prima, " & strClave & ", " & txtDes.Text.Trim
+                strActividad = "Alta: Insumo equipo, " & strClave & ", " & txtDes.Text.Trim
                 Registra_seguridad()
                 Beep()
             End If
@@ -335,7 +335,7 @@ Partial Public Class frmPdp_AltaInsEq
                 Actualiza_datos()
 
                 strTipo = "B"
-                strActividad = "Baja: Insumo materia prima, " & strClave & ", " & txtDes.Text.Trim
+                strActividad = "Baja: Insumo equipo, " & strClave & ", " & txtDes.Text.Trim
                 Registra_seguridad()
                 Beep()
             Catch ex As Exception
