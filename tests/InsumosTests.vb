@@ -52,11 +52,12 @@ Public Class InsumosTests
         Return Consulta("SELECT * FROM SegBitacora WHERE SegBitacora_Act LIKE '%" & strCve & "%' ORDER BY SegBitacora_Fec", modstrCnnBDSEG)
     End Function
 
-    ''' <summary>Answers a lookup as if the user had picked what the action leaves in Module1.</summary>
-    Private Shared Function Cierra(ByVal accion As Action) As Action(Of Form)
+    ''' <summary>Double-clicks the row of a catalogue lookup whose key is given.</summary>
+    Private Shared Function Elige(ByVal strCve As String) As Action(Of Form)
         Return Sub(f)
-                   accion()
-                   f.Close()
+                   Dim frmCat = CType(f, frmPdp_ConsultaCatalogo)
+                   frmCat.grdCat.CurrentRowIndex = Fila(CType(frmCat.grdCat.DataSource, DataView), strCve)
+                   Evento(frmCat.grdCat, "OnDoubleClick")
                End Sub
     End Function
 
@@ -207,13 +208,13 @@ Public Class InsumosTests
         Dim frm = Abre(Of frmPdp_AltaInsMp)()
         Try
             frm.txtIns.Text = "00601"
-            Responde(Sub() frm.mnuConIva.PerformClick(), Cierra(Sub() modClaveIva = "1"))
+            Responde(Sub() frm.mnuConIva.PerformClick(), Elige("1"))
             Assert.Equal("1", frm.txtIva.Text)
             Assert.Equal("11.00", frm.lblIva.Text)
-            Responde(Sub() frm.ConsultarTablaDeIespToolStripMenuItem.PerformClick(), Cierra(Sub() mCveIesp = "08"))
+            Responde(Sub() frm.ConsultarTablaDeIespToolStripMenuItem.PerformClick(), Elige("08"))
             Assert.Equal("08", frm.txtIesp.Text)
             Assert.Equal("8.00", frm.lblIesp.Text)
-            Responde(Sub() frm.cmnuGpo.PerformClick(), Cierra(Sub() modClaveGpo = "102"))
+            Responde(Sub() frm.cmnuGpo.PerformClick(), Elige("102"))
             Assert.Equal("102", frm.txtGpo.Text)
             Assert.Equal("SERVICIOS", frm.lblGpo.Text)
             frm.txtDes.Text = "AGUA"
