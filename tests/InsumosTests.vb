@@ -153,9 +153,12 @@ Public Class InsumosTests
         Try
             Dim textos = Responde(Sub() frm.ConsulotarToolStripButton.PerformClick(),
                                   Sub(f)
-                                      Assert.Equal(1, modTipIns)
-                                      modClaveIns = "100301"
-                                      f.Close()
+                                      Dim frmIns = CType(f, frmPdp_ConsultaInsumos)
+                                      frmIns.txtNombre.Text = "AJO"
+                                      Dim davIns = CType(frmIns.grdIns.DataSource, DataView)
+                                      Assert.Equal(1, davIns.Count)
+                                      frmIns.grdIns.CurrentRowIndex = 0
+                                      Evento(frmIns.grdIns, "OnDoubleClick")
                                   End Sub)
             Assert.Single(textos)
             Assert.Equal("00301", frm.txtIns.Text)
@@ -220,13 +223,17 @@ Public Class InsumosTests
             frm.txtDes.Text = "AGUA"
             Responde(Sub() frm.SelecciónSkusToolStripButton.PerformClick(),
                      Sub(f)
-                         Assert.Equal(100601, modIns)
-                         Assert.Equal("AGUA", modDes)
-                         modVecSel = "0011" & StrDup(96, "0")
-                         f.Close()
+                         Dim frmSel = CType(f, frmPdp_AsignarSel)
+                         Assert.Equal("100601  AGUA", frmSel.lblIns.Text)
+                         For Each strSel As String In {"002", "003"}
+                             frmSel.grdSel.CurrentRowIndex = Fila(CType(frmSel.grdSel.DataSource, DataView), strSel)
+                             Evento(frmSel.grdSel, "OnDoubleClick")
+                         Next
+                         frmSel.GuardarToolStripButton.PerformClick()
                      End Sub)
+            Assert.False(frm.CheckBox1.Checked)
+            Assert.True(frm.CheckBox2.Checked)
             Assert.True(frm.CheckBox3.Checked)
-            Assert.True(frm.CheckBox4.Checked)
         Finally
             frm.Dispose()
         End Try
