@@ -61,8 +61,8 @@ Public Class InsumosTests
                End Sub
     End Function
 
-    Private Shared Sub Tecla(ByVal ctl As Control, ByVal k As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(k)})
+    Private Shared Sub Tecla(ByVal ctl As Control, ByVal k As Keys, Optional ByVal strEvento As String = "OnKeyDown")
+        GetType(Control).GetMethod(strEvento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(k)})
     End Sub
 
     <Fact>
@@ -260,7 +260,7 @@ Public Class InsumosTests
     End Sub
 
     <Fact>
-    Public Sub A_upc_already_used_or_an_empty_description_is_refused()
+    Public Sub A_upc_already_used_or_an_empty_description_is_refused_and_escape_drops_the_edit()
         Siembra()
         Inserta("100801", "NARANJA", "7501000000801", "")
         Dim frm = Abre(Of frmPdp_AltaInsMp)()
@@ -277,6 +277,9 @@ Public Class InsumosTests
             Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
             Assert.Equal("Ya existe este Upc / Sku", frm.ErrorProv.GetError(frm.txtUpc))
             Assert.Equal("00802", frm.txtIns.Text)
+            Tecla(frm.txtDes, Keys.Escape, "OnKeyUp")
+            Assert.Equal("", frm.txtIns.Text)
+            Assert.True(frm.txtIns.Enabled)
         Finally
             frm.Dispose()
         End Try
