@@ -47,6 +47,9 @@ Public Class FormTests
         Construye(New frmPdp_ConsultarDocs, "grdDoc", "grdCdx", "txtFactura")
         Construye(New frmPdp_ConsultarRecetas, "grdIns", "txtNombre", "txtIns")
         Construye(New frmPdp_ConsultarBasicos, "grdIns", "txtNombre", "cmbAnaRes")
+        Construye(New frmPdp_AltaInsMp, "txtIns", "txtDes", "grdSel2", "picIns")
+        Construye(New frmPdp_AltaInsMo, "txtIns", "txtDes", "grdSel", "picIns")
+        Construye(New frmPdp_AltaInsEq, "txtIns", "txtDes", "grdSel", "picIns")
     End Sub
 
     <Fact>
