@@ -602,7 +602,7 @@ Partial Public Class frmPdp_AltaReceta
         End If
     End Sub
 
-    Private Sub mnuConRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConRec.Click
+    Private Sub mnuConRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConRec.Click, ConsultarToolStripButton.Click
         'Importar la clave de la receta
         modTip = 0
         Dim frmLocal As New frmPdp_ConsultarRecetas

@@ -2,7 +2,8 @@
 Namespace NormeZa
 ''' <summary>
 ''' Cost of one batch of a basic (key 4xxxxx): the sum over its lines in vwCdx of
-''' volume x (1 + waste %) x analysis price. Callers divide it by the basic's yield factor.
+''' volume x analysis price, as the forms' own Calcular_CostoUnitarioBasico. Callers divide it by
+''' the basic's yield factor.
 ''' </summary>
 Public Class claseCostoBasico
     Public ClaveBasico As String
@@ -11,13 +12,13 @@ Public Class claseCostoBasico
     Public Sub Calcular_CostoBasico()
         CostoBasico = 0
         Using cnn As New SqlConnection(modstrcnnBDOpe)
-            Dim cmd As New SqlCommand("SELECT aVol, aPde, aPan FROM vwCdx WHERE aCve = @Cve", cnn)
+            Dim cmd As New SqlCommand("SELECT aVol, aPan FROM vwCdx WHERE aCve = @Cve", cnn)
             cmd.Parameters.Add("@Cve", SqlDbType.VarChar, 6).Value = ClaveBasico
             cnn.Open()
             Using dar As SqlDataReader = cmd.ExecuteReader()
                 While dar.Read()
-                    If Not dar.IsDBNull(0) AndAlso Not dar.IsDBNull(2) Then
-                        CostoBasico += dar.GetDecimal(0) * (1 + If(dar.IsDBNull(1), 0D, dar.GetDecimal(1)) / 100) * dar.GetDecimal(2)
+                    If Not dar.IsDBNull(0) AndAlso Not dar.IsDBNull(1) Then
+                        CostoBasico += dar.GetDecimal(0) * dar.GetDecimal(1)
                     End If
                 End While
             End Using

@@ -505,7 +505,7 @@ Partial Public Class frmPdp_AltaReceta
             strOpe = "DELETE FROM OpePlu"
             dapOpe.DeleteCommand = New SqlCommand(strOpe, cnnBDOpe)
             strDatos = strOpe
-            Actualiza_datosOpe()
+            Actualiza_datos()
 
         Catch exc As Exception
             MessageBox.Show(exc.Message)
@@ -516,7 +516,7 @@ Partial Public Class frmPdp_AltaReceta
             strOpe = "DELETE FROM OpePlu2"
             dapOpe.DeleteCommand = New SqlCommand(strOpe, cnnBDOpe)
             strDatos = strOpe
-            Actualiza_datosOpe()
+            Actualiza_datos()
 
         Catch exc As Exception
             MessageBox.Show(exc.Message)
