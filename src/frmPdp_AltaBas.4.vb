@@ -650,17 +650,18 @@ Partial Public Class frmPdp_AltaBas
 
     Private Sub Calcula_total()
         intReg = davCdx.Count.ToString()
-        ' Rows are walked by moving the grid cursor, because each row is read through
-        ' davCdx(grdCdx.CurrentRowIndex).
-        grdCdx.CurrentRowIndex = 0
+        ' Rows are read by their place in davCdx and the grid cursor moves only when there are
+        ' rows: Mono's grid neither follows rows added to a list that was empty when bound nor lets
+        ' the cursor of an empty list move.
+        If intReg > 0 Then grdCdx.CurrentRowIndex = 0
         decTot = 0
         For intI = 1 To intReg
-            strClaveIns = davCdx(grdCdx.CurrentRowIndex())("aIns")
+            strClaveIns = davCdx(intI - 1)("aIns")
             ' Refreshes decPan for each supply, so the total uses looked-up prices rather than the
             ' stored aPan. For example, 2×100 + 3×50 gives 350, and with a factor of 2 the
             ' per-unit total is 175.0000.
             Leer_PrecioAnalisis()
-            decTot = decTot + (CDec(davCdx(grdCdx.CurrentRowIndex())("aVol")) * decPan)
+            decTot = decTot + (CDec(davCdx(intI - 1)("aVol")) * decPan)
             grdCdx.CurrentRowIndex = intI
         Next
         lblReg.Text = davCdx.Count.ToString()
@@ -683,9 +684,12 @@ Partial Public Class frmPdp_AltaBas
     ''' </summary>
     Private Sub Calcular_ExtensionGrid()
         intReg = davCdx.Count.ToString()
+        ' Mono's DataGrid throws when the current row of an empty list is moved; with no rows
+        ' nothing below has any effect.
+        If intReg = 0 Then Exit Sub
         grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
-            strClaveIns = davCdx(grdCdx.CurrentRowIndex())("aIns")
+            strClaveIns = davCdx(intI - 1)("aIns")
             grdCdx.CurrentRowIndex = intI
         Next
         grdCdx.CurrentRowIndex = intReg - 1

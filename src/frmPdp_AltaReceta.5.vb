@@ -204,6 +204,9 @@ Partial Public Class frmPdp_AltaReceta
         decCtoDir = 0 : decManInt = 0 : decUsoHer = 0 : decCtoInd = 0 : decCtoUni = 0
         decCtoMap = 0 : decCtoMao = 0 : decCtoEqu = 0
         intReg = CInt(davCdx.Count.ToString)
+        ' Mono's DataGrid throws when the current row of an empty list is moved; with no rows
+        ' nothing below has any effect.
+        If intReg = 0 Then Exit Sub
 
         grdCdx.CurrentRowIndex = 0
 
@@ -277,6 +280,9 @@ Partial Public Class frmPdp_AltaReceta
     Private Sub Calcular_ExtensionGrid()
 
         intReg = CInt(davCdx.Count.ToString)
+        ' Mono's DataGrid throws when the current row of an empty list is moved; with no rows
+        ' nothing below has any effect.
+        If intReg = 0 Then Exit Sub
 
         grdCdx.CurrentRowIndex = 0
 
