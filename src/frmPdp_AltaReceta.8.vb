@@ -47,15 +47,21 @@ Partial Public Class frmPdp_AltaReceta
     End Function
 
     Private Sub Alta_OpePlu2()
+        ' Graba en el catálogo completo
         Try
-            strOpe = "INSERT INTO OpePlu2 VALUES (" & PreparaStr(strNumPlu) & "," & PreparaStr(strNomPlu) & "," & PreparaStr(strNcoPlu) & "," & PreparaStr(CStr(decPr1Plu)) & "," & PreparaStr(CStr(decPr2Plu)) & "," & PreparaStr(CStr(decPr3Plu)) & "," & PreparaStr(strTip) & ")"
-            dapOpe.InsertCommand = New SqlCommand(strOpe, cnnBDOpe)
-            strDatos = strOpe
-            Actualiza_datos2()
+            cmdDatos = New SqlCommand("INSERT INTO OpePlu2 VALUES (@Plu, @Nom, @Nco, @Pr1, @Pr2, @Pr3, @Tip)", cnnBDOpe)
+            cmdDatos.Parameters.AddWithValue("@Plu", strNumPlu)
+            cmdDatos.Parameters.AddWithValue("@Nom", strNomPlu)
+            cmdDatos.Parameters.AddWithValue("@Nco", strNcoPlu)
+            cmdDatos.Parameters.AddWithValue("@Pr1", decPr1Plu)
+            cmdDatos.Parameters.AddWithValue("@Pr2", decPr2Plu)
+            cmdDatos.Parameters.AddWithValue("@Pr3", decPr3Plu)
+            cmdDatos.Parameters.AddWithValue("@Tip", strTip)
+            cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             MessageBox.Show(exc.Message)
         Finally
-            dapOpe.Dispose()
+            cmdDatos.Dispose()
         End Try
     End Sub
 

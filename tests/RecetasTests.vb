@@ -309,6 +309,9 @@ Public Class RecetasTests
             Assert.Equal(15D, CDec(plus.Rows(1)(2)))
             Assert.Equal("5", CStr(plus.Rows(1)(3)))
             Assert.Equal(3, Consulta("SELECT * FROM OpePlu2").Rows.Count)
+            Dim modif = Consulta("SELECT OpePlu2_Nom, OpePlu2_Pr1 FROM OpePlu2 WHERE OpePlu2_Plu = '51001'").Rows(0)
+            Assert.Equal("EXTRA CREMA", CStr(modif(0)))
+            Assert.Equal(5D, CDec(modif(1)))
             ' 51101 already has its recipe; only 51102 is offered.
             Responde(Sub() frm.mnuConPluSinRec.PerformClick(),
                      Sub(f)
