@@ -265,6 +265,14 @@ Public Class RecetasTests
             frm.txtRec.Text = "00001"
             Assert.True(frm.CheckBox2.Enabled)
             Assert.False(frm.CheckBox3.Enabled)
+            Responde(Sub() frm.SelecciónToolStripButton.PerformClick(),
+                     Sub(f)
+                         Dim frmSel = CType(f, frmPdp_AsignarSel)
+                         frmSel.grdSel.CurrentRowIndex = Fila(CType(frmSel.grdSel.DataSource, DataView), "001")
+                         Evento(frmSel.grdSel, "OnDoubleClick")
+                         frmSel.GuardarToolStripButton.PerformClick()
+                     End Sub)
+            Assert.True(frm.CheckBox1.Checked)
             frm.grdSel.CurrentRowIndex = Fila(CType(frm.grdSel.DataSource, DataView), "002")
             Evento(frm.grdSel, "OnDoubleClick")
             Assert.True(frm.CheckBox2.Checked)
@@ -276,7 +284,7 @@ Public Class RecetasTests
         Finally
             frm.Dispose()
         End Try
-        Assert.StartsWith("0100000000", CStr(Valor("SELECT OpeRec_Sel FROM OpeRec WHERE OpeRec_Cve = '500001'")))
+        Assert.StartsWith("1100000000", CStr(Valor("SELECT OpeRec_Sel FROM OpeRec WHERE OpeRec_Cve = '500001'")))
     End Sub
 
     <Fact>
@@ -326,5 +334,92 @@ Public Class RecetasTests
             frm.Dispose()
             ChDir(strDir)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Finding_a_recipe_in_the_lookup_loads_it_with_its_costs()
+        Siembra()
+        Dim frm = Receta()
+        Try
+            Responde(Sub() frm.ConsultarToolStripButton.PerformClick(),
+                     Sub(f)
+                         Dim frmCon = CType(f, frmPdp_ConsultarRecetas)
+                         frmCon.grdIns.CurrentRowIndex = Fila(CType(frmCon.grdIns.DataSource, DataView), "500002")
+                         frmCon.InsertarToolStripButton.PerformClick()
+                     End Sub)
+            Assert.Equal("00002", frm.txtRec.Text)
+            Assert.Equal("FLAN", frm.txtDes.Text)
+            Assert.Equal("15.5000", frm.lblCtoUni.Text)
+            Assert.False(frm.ConsultarToolStripButton.Enabled)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Copying_a_recipe_takes_its_lines_under_a_new_key()
+        Siembra()
+        Dim frm = Receta()
+        Try
+            frm.mnuDupRec.PerformClick()
+            Responde(Sub() frm.txtRec.Text = "00020",
+                     Sub(f)
+                         Dim frmAna = CType(f, frmPdp_Recetario)
+                         frmAna.grdIns.CurrentRowIndex = Fila(CType(frmAna.grdIns.DataSource, DataView), "500001")
+                         frmAna.InsertarToolStripButton.PerformClick()
+                     End Sub)
+            Assert.Equal("PASTEL", frm.txtDes.Text)
+            Assert.Equal("3", frm.lblReg.Text)
+            Assert.Equal("46.5000", frm.lblCtoUni.Text)
+            frm.txtDes.Text = "PASTEL CHICO"
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Equal("PASTEL CHICO", CStr(Valor("SELECT OpeRec_Des FROM OpeRec WHERE OpeRec_Cve = '500020'")).Trim)
+        Assert.Equal(3, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '500020'").Rows.Count)
+        Assert.Equal(3, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '500001'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub A_recipe_made_here_prints_with_and_without_costs()
+        Siembra()
+        Dim frm = Receta()
+        Try
+            frm.txtRec.Text = "00030"
+            frm.txtDes.Text = "TARTA"
+            frm.txtUni.Text = "PZA"
+            frm.cmbTip.SelectedIndex = 1
+            Renglon(frm, "400002", "2", "0")
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        modStaRep = 1
+        modRepRec = 34
+        Dim textos As New List(Of String), tablas As New List(Of DataTable)
+        Dim visor As Action(Of Form) = Sub(f)
+                                           For Each ctl As Control In CType(f, frmPdp_ImpReportes).CrystalReportViewer1.Controls
+                                               If TypeOf ctl Is TextBox Then textos.Add(ctl.Text)
+                                               If TypeOf ctl Is DataGridView Then tablas.Add(CType(CType(ctl, DataGridView).DataSource, DataTable))
+                                           Next
+                                           f.Close()
+                                       End Sub
+        Dim ana As New frmPdp_Recetario
+        Try
+            Assert.Empty(Responde(Sub() ana.Show()))
+            ana.grdIns.CurrentRowIndex = Fila(CType(ana.grdIns.DataSource, DataView), "500030")
+            Evento(ana.grdIns)
+            ana.chkExh.Checked = True
+            Responde(Sub() ana.ImprimirToolStripButton.PerformClick(), visor)
+            ana.chkReceta.Checked = True
+            Responde(Sub() ana.ImprimirToolStripButton.PerformClick(), visor)
+        Finally
+            ana.Dispose()
+        End Try
+        Assert.Contains("RecetaCP0.rpt", textos(0))
+        Assert.Equal(1, tablas(0).Rows.Count)
+        Assert.Equal(15.5D, CDec(tablas(0).Rows(0)("aPan")))
+        Assert.Contains("RecetaSP0.rpt", textos(1))
     End Sub
 End Class
