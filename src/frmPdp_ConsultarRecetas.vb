@@ -564,6 +564,7 @@ L0:
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
+        grdIns.DataSource = Nothing
         grdIns.DataSource = davRec
         ' The count shown is the number of rows left after the filter.
         lblReg.Text = davRec.Count.ToString()
@@ -1362,8 +1363,8 @@ L0:
         Catch ex As Exception
         Finally
             'Closes the stream.
-            br.Close()
-            fs.Close()
+            If Not br Is Nothing Then br.Close()
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
