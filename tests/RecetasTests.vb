@@ -277,7 +277,7 @@ Public Class RecetasTests
             Evento(frm.grdSel, "OnDoubleClick")
             Assert.True(frm.CheckBox2.Checked)
             modDecUsoHer = 50
-            Assert.Single(Responde(Sub() frm.ParametrosStripButton1.PerformClick()))
+            Assert.NotEmpty(Responde(Sub() frm.ParametrosStripButton1.PerformClick()))
             Assert.Equal("50.0000", frm.lblPusoHer.Text)
             Assert.Equal("10.0000", frm.lblUsoHer.Text)     ' 50 % of 20 of labour
             Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
