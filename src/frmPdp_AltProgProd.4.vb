@@ -124,6 +124,8 @@ Partial Public Class frmPdp_AltProgProd
         Tipo_de_Cambio()
         decExt = decCan * decUni
         If bolNuevoCdx Then
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 With davCdx.AddNew
                     .BeginEdit()
@@ -140,6 +142,7 @@ Partial Public Class frmPdp_AltProgProd
             Catch excG As Exception
                 MessageBox.Show(excG.Message.ToString)
             End Try
+            grdCdx.DataSource = davCdx
         Else
             Try
                 With davCdx

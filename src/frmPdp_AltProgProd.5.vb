@@ -148,7 +148,7 @@ Partial Public Class frmPdp_AltProgProd
     Private Sub Calcula_total()
         '*** calculo totales y cuenta los registros
         intReg = CInt(davCdx.Count.ToString)
-        grdCdx.CurrentRowIndex = 0
+        If intReg > 0 Then grdCdx.CurrentRowIndex = 0
         decTotSub = 0
         decTotIva = 0
         For intI = 1 To intReg
@@ -683,6 +683,8 @@ Partial Public Class frmPdp_AltProgProd
         Tipo_de_Cambio() '*** 20090226
         decExt = decCan * decUni
         If bolNuevoCdx = True Then '*** Agrega
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 Dim dvwFila As DataRowView
                 dvwFila = davCdx.AddNew
@@ -698,6 +700,7 @@ Partial Public Class frmPdp_AltProgProd
             Catch Excep As System.Exception
                 MessageBox.Show(Excep.Message.ToString)
             End Try
+            grdCdx.DataSource = davCdx
         Else '*** Actualiza
             Try
                 ' The update path takes the key from strClaveIns, while the add path takes it from

@@ -300,6 +300,8 @@ Partial Public Class frmPdp_ManModProgProd
         decExt = decCan * decUni
 
         If bolNuevoCdx = True Then
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 Dim drCdx As DataRowView = davCdx.AddNew
                 drCdx.BeginEdit()
@@ -314,6 +316,7 @@ Partial Public Class frmPdp_ManModProgProd
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
+            grdCdx.DataSource = davCdx
         Else
             Try
                 davCdx(grdCdx.CurrentRowIndex).Item("aIns") = strClaveRec.Trim

@@ -366,7 +366,7 @@ Partial Public Class frmPdp_ManModProgProd
     End Sub
     Private Sub Calcula_total()
         intReg = davCdx.Count.ToString
-        grdCdx.CurrentRowIndex = 0
+        If intReg > 0 Then grdCdx.CurrentRowIndex = 0
         decTotSub = 0
         decTotIva = 0
         For intI = 1 To intReg

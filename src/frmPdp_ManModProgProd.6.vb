@@ -371,6 +371,8 @@ Partial Public Class frmPdp_ManModProgProd
         decExt = decCan * decUni
 
         If bolNuevoCdx = True Then
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 Dim drwCdx As DataRowView = davCdx.AddNew()
                 drwCdx.BeginEdit()
@@ -386,6 +388,7 @@ Partial Public Class frmPdp_ManModProgProd
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
+            grdCdx.DataSource = davCdx
             'Cambio 034
         Else
             Try
