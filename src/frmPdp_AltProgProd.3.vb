@@ -86,6 +86,9 @@ Partial Public Class frmPdp_AltProgProd
         ' is still set below.
         If grdCdx.CurrentRowIndex <> -1 Then
             davCdx.Delete(grdCdx.CurrentRowIndex)
+            ' Rebound so that Mono's DataGrid drops the deleted row's place.
+            grdCdx.DataSource = Nothing
+            grdCdx.DataSource = davCdx
             ' Totals are recomputed after the row leaves the view, so the labels drop the deleted
             ' line.
             Call Calcula_total()
@@ -93,7 +96,7 @@ Partial Public Class frmPdp_AltProgProd
             btnBorrar.Visible = False
             btnGrabar.Visible = False
             Call Inicializar_Insumo()
-            ActivarInactivar_Grabar(True)
+            ActivarInactivar_Grabar(davCdx.Count > 0)
             txtRec.Focus()
         End If
         bolNuevoCdx = True

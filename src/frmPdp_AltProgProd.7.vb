@@ -231,6 +231,10 @@ Partial Public Class frmPdp_AltProgProd
         Dim frm As New frmPdp_ImpReportes
         frm.ShowDialog()
         frm.Dispose()
+        ' Logged before the screen is cleared for the next programme, so it names the one printed.
+        strTipo = "R"
+        strActividad = "Reporte: Prog de Prod " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
+        Registra_seguridad()
 
         Finalizar_grabar()
         Inicializar_Totales()
@@ -238,9 +242,6 @@ Partial Public Class frmPdp_AltProgProd
         Proceso_Inicial()
         Cursor.Current = Cursors.Default
 
-        strTipo = "R"
-        strActividad = "Reporte: Prog de Prod " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
-        Registra_seguridad()
     End Sub
 
     Private Sub Calcular_Venta()

@@ -104,6 +104,9 @@ Partial Public Class frmPdp_ManModProgProd
             ' The grid's row index is used as the position in davCdx, so the grid must list davCdx
             ' rows in the same order.
             davCdx.Delete(grdCdx.CurrentRowIndex)
+            ' Rebound so that Mono's DataGrid drops the deleted row's place.
+            grdCdx.DataSource = Nothing
+            grdCdx.DataSource = davCdx
             Call Calcula_total()
             Call Calcula_TotalExt()
 
@@ -111,7 +114,7 @@ Partial Public Class frmPdp_ManModProgProd
             btnGrabar.Visible = False
 
             Call Inicializar_Insumo()
-            Call ActivarInactivar_Grabar(True)
+            Call ActivarInactivar_Grabar(davCdx.Count > 0)
 
             txtRec.Focus()
         End If

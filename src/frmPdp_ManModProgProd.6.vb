@@ -624,6 +624,11 @@ Partial Public Class frmPdp_ManModProgProd
 
         Dim frmReportes As New frmPdp_ImpReportes
         frmReportes.ShowDialog()
+        'Registro de Seguridad
+        ' Logged before the screen is cleared for the next programme, so it names the one printed.
+        strTipo = "R"
+        strActividad = "Reporte: Prog de Prod " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
+        Registra_seguridad()
 
         Finalizar_grabar()
 
@@ -633,10 +638,6 @@ Partial Public Class frmPdp_ManModProgProd
 
         Cursor.Current = Cursors.Default
 
-        'Registro de Seguridad
-        strTipo = "R"
-        strActividad = "Reporte: Prog de Prod " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
-        Registra_seguridad()
 
     End Sub
 
