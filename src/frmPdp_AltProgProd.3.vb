@@ -87,8 +87,7 @@ Partial Public Class frmPdp_AltProgProd
         If grdCdx.CurrentRowIndex <> -1 Then
             davCdx.Delete(grdCdx.CurrentRowIndex)
             ' Rebound so that Mono's DataGrid drops the deleted row's place.
-            grdCdx.DataSource = Nothing
-            grdCdx.DataSource = davCdx
+            grdCdx.DataSource = Nothing : grdCdx.DataSource = davCdx
             ' Totals are recomputed after the row leaves the view, so the labels drop the deleted
             ' line.
             Call Calcula_total()

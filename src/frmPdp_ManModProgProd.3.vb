@@ -105,8 +105,7 @@ Partial Public Class frmPdp_ManModProgProd
             ' rows in the same order.
             davCdx.Delete(grdCdx.CurrentRowIndex)
             ' Rebound so that Mono's DataGrid drops the deleted row's place.
-            grdCdx.DataSource = Nothing
-            grdCdx.DataSource = davCdx
+            grdCdx.DataSource = Nothing : grdCdx.DataSource = davCdx
             Call Calcula_total()
             Call Calcula_TotalExt()
 
