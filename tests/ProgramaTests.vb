@@ -159,8 +159,9 @@ Public Class ProgramaTests
         Try
             modClaveCli = ""
             Responde(Sub() frm.mncCli.PerformClick(), Sub(f)
-                                                          modClaveCli = "93002"
-                                                          f.Close()
+                                                          Dim grd = CType(f, frmPdp_ConsultaClientes).grdCat
+                                                          grd.CurrentRowIndex = Fila(CType(grd.DataSource, DataView), "93002")
+                                                          Evento(grd, "OnDoubleClick")
                                                       End Sub)
             Assert.Equal("COMEDOR SUR", frm.lblCli.Text)
             Responde(Sub() frm.mnuConRec.PerformClick(), Sub(f)
