@@ -371,6 +371,8 @@ Partial Public Class frmPdp_ManModProgProd
         decExt = decCan * decUni
 
         If bolNuevoCdx = True Then
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 Dim drwCdx As DataRowView = davCdx.AddNew()
                 drwCdx.BeginEdit()
@@ -386,6 +388,7 @@ Partial Public Class frmPdp_ManModProgProd
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
+            grdCdx.DataSource = davCdx
             'Cambio 034
         Else
             Try
@@ -621,6 +624,11 @@ Partial Public Class frmPdp_ManModProgProd
 
         Dim frmReportes As New frmPdp_ImpReportes
         frmReportes.ShowDialog()
+        'Registro de Seguridad
+        ' Logged before the screen is cleared for the next programme, so it names the one printed.
+        strTipo = "R"
+        strActividad = "Reporte: Prog de Prod " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
+        Registra_seguridad()
 
         Finalizar_grabar()
 
@@ -630,10 +638,6 @@ Partial Public Class frmPdp_ManModProgProd
 
         Cursor.Current = Cursors.Default
 
-        'Registro de Seguridad
-        strTipo = "R"
-        strActividad = "Reporte: Prog de Prod " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
-        Registra_seguridad()
 
     End Sub
 
