@@ -50,6 +50,12 @@ Public Class FormTests
         Construye(New frmPdp_AltaInsMp, "txtIns", "txtDes", "grdSel2", "picIns")
         Construye(New frmPdp_AltaInsMo, "txtIns", "txtDes", "grdSel", "picIns")
         Construye(New frmPdp_AltaInsEq, "txtIns", "txtDes", "grdSel", "picIns")
+        Construye(New frmPdp_AltaReceta, "txtRec", "grdCdx", "grdSel")
+        Construye(New frmPdp_AltaBas, "txtBas", "grdCdx", "grdSel")
+        Construye(New frmPdp_ConsultarPlusRec, "grdIns", "txtNombre")
+        Construye(New frmPdp_AltProgProd, "grdCdx", "txtCli", "txtRec")
+        Construye(New frmPdp_ManModProgProd, "grdCdx", "txtFac", "txtCli")
+        Construye(New frmPdp_MenuPrincipal, "MenuStrip1", "ToolStrip1", "lblNomMes")
     End Sub
 
     <Fact>
