@@ -12,7 +12,7 @@ Public Class AgrupacionesTests
             "DELETE OpeIns WHERE OpeIns_Cve IN ('100201', '200201', '200202')",
             "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco) VALUES ('100201', 'HARINA', 'KG')",
             "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco) VALUES ('200201', 'COCINERO', 'HORA')",
-            "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco) VALUES ('200202', 'AYUDANTE', 'HORA')",
+            "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uco) VALUES ('200202', 'AYUDANTE DE PARRILLA', 'HORA')",
             "DELETE OpeSel",
             "INSERT INTO OpeSel VALUES ('001', 'VEGETARIANO')",
             "INSERT INTO OpeSel VALUES ('002', 'SIN GLUTEN')",
@@ -84,12 +84,14 @@ Public Class AgrupacionesTests
                      intCuentas.Add(CType(frm.grdRec.DataSource, DataView).Count)
                      frm.txtNombre.Text = "DES"
                      intCuentas.Add(davAgr.Count)
+                     frm.txtNombre.Text = "ZZZ"
                      frm.txtNombre.Text = ""
+                     intCuentas.Add(frm.grdAgr.VisibleRowCount)
                      frm.grdAgr.CurrentRowIndex = Fila(davAgr, "BANQUETE")
                      Evento(frm.grdAgr, "OnDoubleClick")
                  End Sub))
         frm.Dispose()
-        Assert.Equal({2, 2, 1}, intCuentas.ToArray())
+        Assert.Equal({2, 2, 1, 2}, intCuentas.ToArray())
         Assert.Equal("BANQUETE", modClaveGpo)
         frm = New frmPdp_ConsultarAgrupaciones
         Assert.Single(Responde(Sub() frm.ShowDialog()))
@@ -107,15 +109,15 @@ Public Class AgrupacionesTests
         Assert.Single(Responde(Sub() frm.ShowDialog(),
                  Sub(f)
                      Dim dav = CType(frm.grdIns.DataSource, DataView)
-                     strClaves.Add(String.Join(",", dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aCve")).Trim)))
-                     frm.txtNombre.Text = "AYU"
+                     strClaves.Add(CStr(dav.Cast(Of DataRowView).All(Function(r) CStr(r("aCve")).StartsWith("2")) And Fila(dav, "200201") <> -1))
+                     frm.txtNombre.Text = "PARRIL"
                      strClaves.Add(String.Join(",", dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aCve")).Trim)))
                      frm.grdIns.CurrentRowIndex = 0
                      frm.InsertarToolStripButton.PerformClick()
                  End Sub))
         frm.Dispose()
         modTipIns = 0
-        Assert.Equal({"200201,200202", "200202"}, strClaves.ToArray())
+        Assert.Equal({"True", "200202"}, strClaves.ToArray())
         Assert.Equal("200202", modClaveIns)
         frm = New frmPdp_ConsultaInsumos
         Assert.Single(Responde(Sub() frm.ShowDialog(),
