@@ -56,6 +56,12 @@ Public Class FormTests
         Construye(New frmPdp_AltProgProd, "grdCdx", "txtCli", "txtRec")
         Construye(New frmPdp_ManModProgProd, "grdCdx", "txtFac", "txtCli")
         Construye(New frmPdp_MenuPrincipal, "MenuStrip1", "ToolStrip1", "lblNomMes")
+        Construye(New frmPdp_ConsultaInsumos, "txtNombre", "grdIns")
+        Construye(New frmPdp_ConsultarAgrupaciones, "txtNombre", "grdAgr", "grdRec")
+        Construye(New frmPdp_AltaAgrupaciones, "txtAgr", "txtRec", "txtCan", "grdRag")
+        Construye(New frmPdp_AsignarSel, "lblIns", "grdSel")
+        Construye(New frmPdp_ManPeriodo, "txtMes", "lblNomMes")
+        Construye(New frmPdp_ManParametros, "txtAlmVta", "txtTca", "lblMsgBD")
     End Sub
 
     <Fact>
