@@ -16,6 +16,7 @@ Partial Public Class frmPdp_ConsultaCatalogo
                    ByVal accClave As Action(Of String), ByVal ParamArray strCols() As String)
         MyBase.New()
         InitializeComponent()
+        Name = Me.GetType().Name
         Text = strTitulo
         strTabla = strTablaCat
         intRep = intReporte

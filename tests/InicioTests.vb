@@ -4,7 +4,7 @@ Public Class InicioTests
     ' Each leaf item of the menu and the toolbar, with the window that it opens (a form's name or a
     ' message's text); "" for an item that opens nothing.
     Private Shared ReadOnly Pantallas As New Dictionary(Of String, String) From {
-        {"AltProgramaToolStripMenuItem", "frmPdp_AltProgProd"}, {"ALtRecetasToolStripMenuItem", "frmPdp_AltaReceta"},
+        {"AltProgramaToolStripMenuItem", "frmPdp_AltProgProd"}, {"ALtRecetasToolStripMenuItem", "frmPdpu_AltaReceta"},
         {"AltAlmacenesToolStripMenuItem", "frmPdp_AltaAlmacen"}, {"AltGruposToolStripMenuItem", "frmPdp_AltaGrupo"},
         {"AltSeleccionesToolStripMenuItem", "frmPdp_AltaSel2"}, {"AltAgrupacionesToolStripMenuItem", "frmPdp_AltaAgrupaciones"},
         {"PROCESOToolStripMenuItem", ""}, {"ProgramaDeProduccióToolStripMenuItem", "frmPdp_AltProgProd"},
