@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 ''' <summary>
 ''' Groupings of recipes (OpeRag, read through VwRag): a key names a set of recipes, each with its

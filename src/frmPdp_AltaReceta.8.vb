@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 Partial Public Class frmPdp_AltaReceta
     Inherits System.Windows.Forms.Form

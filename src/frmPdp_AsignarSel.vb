@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 ''' <summary>
 ''' Marks which of the selections 001 to 010 (vwSel) the item being edited (modIns, modDes) belongs

@@ -23,6 +23,7 @@ Partial Class frmPdp_ConsultaInsumos
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.InsertarToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.NuevoToolStripButton1 = New System.Windows.Forms.ToolStripButton()
+        Me.ImprimirToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.txtNombre = New System.Windows.Forms.TextBox()
         Me.grdIns = New System.Windows.Forms.DataGrid()
@@ -40,7 +41,7 @@ Partial Class frmPdp_ConsultaInsumos
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InsertarToolStripButton, Me.NuevoToolStripButton1})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InsertarToolStripButton, Me.NuevoToolStripButton1, Me.ImprimirToolStripButton})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(640, 25)
@@ -59,6 +60,13 @@ Partial Class frmPdp_ConsultaInsumos
         Me.NuevoToolStripButton1.Name = "NuevoToolStripButton1"
         Me.NuevoToolStripButton1.Text = "&Limpiar"
         Me.NuevoToolStripButton1.ToolTipText = "Limpiar el filtro"
+        '
+        'ImprimirToolStripButton
+        '
+        Me.ImprimirToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ImprimirToolStripButton.Name = "ImprimirToolStripButton"
+        Me.ImprimirToolStripButton.Text = "&Imprimir"
+        Me.ImprimirToolStripButton.ToolTipText = "Imprimir el catálogo de insumos de la lista"
         '
         'Label1
         '
@@ -183,6 +191,7 @@ Partial Class frmPdp_ConsultaInsumos
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents InsertarToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents NuevoToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImprimirToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents txtNombre As System.Windows.Forms.TextBox
     Friend WithEvents grdIns As System.Windows.Forms.DataGrid

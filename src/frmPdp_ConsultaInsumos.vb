@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 ''' <summary>
 ''' Lookup of inputs (OpeIns). With modTipIns = 1 it lists only the inputs of type modTip (the first
@@ -95,6 +93,19 @@ Public Class frmPdp_ConsultaInsumos
     Private Sub NuevoToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton1.Click
         txtNombre.Text = ""
         txtNombre.Focus()
+    End Sub
+
+    ''' <summary>Prints the inputs catalogue of the list (report 3, inputs layout) with the type it shows.</summary>
+    Private Sub ImprimirToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripButton.Click
+        modRep = 3
+        mTipRep = 1
+        modTip2 = If(modTipIns = 1, modTip.ToString, "")
+        modGrupo = ""
+        modNombreGrupo = ""
+        modDataView = davIns
+        Dim ImprimeReporte As New frmPdp_ImpReportes
+        ImprimeReporte.ShowDialog()
+        ImprimeReporte.Dispose()
     End Sub
 
     ''' <summary>The grid takes Enter for itself, so Enter (choose) and Esc (cancel) are caught here.</summary>

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 ''' <summary>
 ''' Lookup of the groupings of recipes (VwRag): the keys on the left, the recipes of the current one

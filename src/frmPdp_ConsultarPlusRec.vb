@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 ''' <summary>
 ''' Plus of the local catalogue (OpePlu, 5 digits) that have no recipe 5 + plu yet: picking one

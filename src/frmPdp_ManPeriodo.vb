@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 Namespace NormeZa
 ''' <summary>
 ''' The operating month: kept in OpePrm row 0001 (OpePrm_Mes, the ordinal 7 that the main menu's

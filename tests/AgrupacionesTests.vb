@@ -131,6 +131,34 @@ Public Class AgrupacionesTests
     End Sub
 
     <Fact>
+    Public Sub Printing_the_inputs_lookup_sends_its_list_to_the_inputs_catalogue()
+        Siembra()
+        modTip = 2
+        modTipIns = 1
+        Dim strTexto As String = Nothing
+        Dim tabla As DataTable = Nothing
+        Dim frm As New frmPdp_ConsultaInsumos
+        Try
+            frm.Show()
+            frm.txtNombre.Text = "PARRIL"
+            Responde(Sub() frm.ImprimirToolStripButton.PerformClick(),
+                     Sub(f)
+                         For Each ctl As Control In CType(f, frmPdp_ImpReportes).CrystalReportViewer1.Controls
+                             If TypeOf ctl Is TextBox Then strTexto = ctl.Text
+                             If TypeOf ctl Is DataGridView Then tabla = CType(CType(ctl, DataGridView).DataSource, DataTable)
+                         Next
+                         f.Close()
+                     End Sub)
+        Finally
+            frm.Dispose()
+            modTipIns = 0
+        End Try
+        Assert.Contains("cyrInsumos", strTexto)
+        Assert.Contains("Tipo: 2", strTexto)
+        Assert.Equal({"200202"}, tabla.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aCve")).Trim).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Assigned_selections_come_back_in_modVecSel()
         Siembra()
         modIns = CInt("1" & "00201")
