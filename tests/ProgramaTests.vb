@@ -151,6 +151,15 @@ Public Class ProgramaTests
             frmCon.Dispose()
         End Try
     End Sub
+    ''' <summary>Double-clicks, in the lookup that the answer gets, the row of the grid whose aCve is given.</summary>
+    Private Shared Function Elige(ByVal strGrid As String, ByVal strCve As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim grd = CType(f.Controls.Find(strGrid, True)(0), DataGrid)
+                   grd.CurrentRowIndex = Fila(CType(grd.DataSource, DataView), strCve)
+                   Evento(grd, "OnDoubleClick")
+               End Sub
+    End Function
+
     <Fact>
     Public Sub Client_and_recipes_picked_from_the_lookups_are_saved_and_the_analysis_screen_costs_them()
         Siembra()
@@ -164,16 +173,10 @@ Public Class ProgramaTests
                                                           Evento(grd, "OnDoubleClick")
                                                       End Sub)
             Assert.Equal("COMEDOR SUR", frm.lblCli.Text)
-            Responde(Sub() frm.mnuConRec.PerformClick(), Sub(f)
-                                                             modClaveRec = "593001"
-                                                             f.Close()
-                                                         End Sub)
+            Responde(Sub() frm.mnuConRec.PerformClick(), Elige("grdIns", "593001"))
             Assert.Equal("SOPA DE FIDEO", frm.lblRec.Text)
             Escribe(frm.txtCan, "4")
-            Responde(Sub() frm.mnuAnaRec.PerformClick(), Sub(f)
-                                                             modClaveRec = "593002"
-                                                             f.Close()
-                                                         End Sub)
+            Responde(Sub() frm.mnuAnaRec.PerformClick(), Elige("grdIns", "593002"))
             Assert.Equal("ARROZ ROJO", frm.lblRec.Text)
             Escribe(frm.txtCan, "10")
             Assert.Equal("130.00", frm.lblSub.Text)
@@ -206,10 +209,7 @@ Public Class ProgramaTests
         Dim frm = Alta()
         Try
             Escribe(frm.txtCli, "93001")
-            Responde(Sub() frm.mnuConAgr.PerformClick(), Sub(f)
-                                                             modClaveGpo = "G930"
-                                                             f.Close()
-                                                         End Sub)
+            Responde(Sub() frm.mnuConAgr.PerformClick(), Elige("grdAgr", "G930"))
             Assert.Equal("2", frm.lblReg.Text)
             ' 10 soups at 6.00 and 20 rice dishes at 2.00.
             Assert.Equal("100.00", frm.lblSub.Text)
