@@ -1,6 +1,6 @@
 Namespace NormeZa
 ''' <summary>
-''' Lookup of inputs (OpeIns). With modTipIns = 1 it lists only the inputs of type modTip (the first
+''' Lookup of inputs (OpeIns), found by description, key or UPC. With modTipIns = 1 it lists only the inputs of type modTip (the first
 ''' character of the key); otherwise all of them. The chosen key goes back in modClaveIns ("" when
 ''' closed without choosing).
 ''' </summary>
@@ -41,7 +41,7 @@ Public Class frmPdp_ConsultaInsumos
         Try
             cnnBDOpeIns.ConnectionString = modstrcnnBDOpe
             cnnBDOpeIns.Open()
-            strIns = "SELECT OpeIns_Cve AS aCve, OpeIns_Des AS aDes, OpeIns_Uco AS aUco, OpeIns_Gpo AS aGpo FROM OpeIns"
+            strIns = "SELECT OpeIns_Cve AS aCve, OpeIns_Des AS aDes, OpeIns_Uco AS aUco, OpeIns_Gpo AS aGpo, OpeIns_Upc AS aUpc FROM OpeIns"
             dapIns.SelectCommand = New SqlCommand(strIns, cnnBDOpeIns)
             If modTipIns = 1 Then
                 dapIns.SelectCommand.CommandText = strIns & " WHERE SUBSTRING(OpeIns_Cve, 1, 1) = @Tip"
@@ -65,7 +65,7 @@ Public Class frmPdp_ConsultaInsumos
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         Dim strTxt As String = Replace(txtNombre.Text.Trim, "'", "''")
-        davIns.RowFilter = "(aDes LIKE '*" & strTxt & "*' OR aCve LIKE '" & strTxt & "*')"
+        davIns.RowFilter = "(aDes LIKE '*" & strTxt & "*' OR aCve LIKE '" & strTxt & "*' OR aUpc LIKE '" & strTxt & "*')"
         grdIns.DataSource = Nothing : grdIns.DataSource = davIns
         lblReg.Text = davIns.Count.ToString
     End Sub

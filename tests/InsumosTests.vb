@@ -154,7 +154,7 @@ Public Class InsumosTests
             Dim textos = Responde(Sub() frm.ConsulotarToolStripButton.PerformClick(),
                                   Sub(f)
                                       Dim frmIns = CType(f, frmPdp_ConsultaInsumos)
-                                      frmIns.txtNombre.Text = "AJO"
+                                      frmIns.txtNombre.Text = "7501000000301"   ' its UPC
                                       Dim davIns = CType(frmIns.grdIns.DataSource, DataView)
                                       Assert.Equal(1, davIns.Count)
                                       frmIns.grdIns.CurrentRowIndex = 0
