@@ -35,6 +35,7 @@ Friend Module Escenario
         modTca = 1
         modStaRep = 0
         modRep = 0
+        mVecCnx = StrDup(10, "0")
     End Sub
 
     Public Function Ejecuta(ByVal strSql As String, Optional ByVal strCadena As String = Nothing) As Integer

@@ -28,7 +28,7 @@ Public Class InicioTests
         For Each item As ToolStripItem In items
             If TypeOf item Is ToolStripSeparator Then Continue For
             Dim mnu = TryCast(item, ToolStripMenuItem)
-            If mnu IsNot Nothing AndAlso mnu.DropDownItems.Count > 0 Then
+            If mnu IsNot Nothing AndAlso mnu.DropDownItems.Cast(Of ToolStripItem)().Any(Function(i) Not TypeOf i Is ToolStripSeparator) Then
                 For Each hoja In Hojas(mnu.DropDownItems)
                     Yield hoja
                 Next
@@ -89,5 +89,14 @@ Public Class InicioTests
         Finally
             frm.Dispose()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub About_shows_the_program_version()
+        Prepara()
+        Using frm As New frmPdp_AcercaDe
+            frm.Show()
+            Assert.StartsWith("Versión 1.1.2.10501 ", frm.lblVersion.Text)
+        End Using
     End Sub
 End Class
