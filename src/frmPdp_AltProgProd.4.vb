@@ -500,6 +500,7 @@ Partial Public Class frmPdp_AltProgProd
     ''' changes what lands in each field.
     ''' </summary>
     Private Sub Leer_Rec()
+        Tipo_de_Cambio()
         Try
             bolExisteRec = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -523,7 +524,10 @@ Partial Public Class frmPdp_AltProgProd
                         lblUni.Text = ""
                     End Try
                     Try
-                        txtUni.Text = Format(darRec.GetDecimal(11), "##0.0000")
+                        decUni = darRec.GetDecimal(11)
+                        ' The catalogue price is in pesos and is divided by decTca in dollar mode.
+                        If radD.Checked Then decUni = decUni / decTca
+                        txtUni.Text = Format(decUni, "##0.0000")
                     Catch exc As Exception
                         txtUni.Text = Format(0, "##0.0000")
                     End Try

@@ -129,6 +129,7 @@ Partial Public Class frmPdp_AltProgProd
 		PBar1.Step = 1
 	End Sub
 	Private Sub mnuConAgr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConAgr.Click
+		modStaRep = 0
 		Dim frmConAgr As New frmPdp_ConsultarAgrupaciones()
 		frmConAgr.ShowDialog()
 		frmConAgr.Dispose()
@@ -139,6 +140,7 @@ Partial Public Class frmPdp_AltProgProd
 			txtRec.Focus()
 		Else
 			Exhibe_Agrupacion()
+			Tipo_de_Cambio()
 			If davCdx3.Count > 0 Then
 				' This connection stays open for the whole loop and is used by every cost query.
 				cnnBDOpeCdx.ConnectionString = modstrcnnBDOpe
@@ -167,6 +169,8 @@ Partial Public Class frmPdp_AltProgProd
 					End Try
 					Calcular_CostoUnitarioReceta()
 					decUni = decCtoUni
+					' The cost is in pesos: in dollar mode it is divided by the rate, as Leer_Rec does.
+					If radD.Checked Then decUni = decUni / decTca
 					' Every line is costed, but only lines with a positive quantity reach the
 					' grid.
 					If decCan > 0 Then
@@ -232,6 +236,14 @@ Partial Public Class frmPdp_AltProgProd
 	Private Sub Calcular_CostoUnitarioReceta()
 		Try
 			Try
+				' The supervision percentage is the recipe's own (OpeRec_Man); a null one counts as 0.
+				Dim cmdPmi As New SqlCommand("SELECT OpeRec_Man FROM OpeRec WHERE OpeRec_Cve = @Cve", cnnBDOpeCdx)
+				cmdPmi.Parameters.AddWithValue("@Cve", strClaveRec)
+				Try
+					decPmi = cmdPmi.ExecuteScalar()
+				Catch ex As Exception
+					decPmi = 0
+				End Try
 				strCdx4 = "SELECT * FROM vwCdx WHERE aCve = " & PreparaStr(strClaveRec)
 				dapCdx4.SelectCommand = New SqlCommand(strCdx4, cnnBDOpeCdx)
 				dasCdx4 = New DataSet

@@ -4,7 +4,8 @@
 Public Class ProgramaTests
     ' Clients 93001 (HOTEL NORTE) and 93002 (COMEDOR SUR); recipes 593001 SOPA DE FIDEO (sold at
     ' 12.50, one material 193001 of 2 x 3.00 = cost 6.00) and 593002 ARROZ ROJO (sold at 8.00, cost
-    ' 4 x 0.50 = 2.00); grouping G930 of 10 soups and 20 rice dishes. VAT table "0" is 16 %.
+    ' 4 x 0.50 = 2.00); grouping G930 of 10 soups and 20 rice dishes; labour 293001 at 5.00 an
+    ' hour. VAT table "0" is 16 %.
     Private Shared Sub Siembra()
         Prepara()
         modForPdp = "1"
@@ -24,9 +25,10 @@ Public Class ProgramaTests
             "DELETE OpeRec WHERE OpeRec_Cve IN ('593001', '593002')",
             "INSERT INTO OpeRec (OpeRec_Cve, OpeRec_Des, OpeRec_Uni, OpeRec_Man, OpeRec_Ven) VALUES ('593001', 'SOPA DE FIDEO', 'PORCION', 0, 12.5)",
             "INSERT INTO OpeRec (OpeRec_Cve, OpeRec_Des, OpeRec_Uni, OpeRec_Man, OpeRec_Ven) VALUES ('593002', 'ARROZ ROJO', 'PORCION', 0, 8)",
-            "DELETE OpeIns WHERE OpeIns_Cve IN ('193001', '193002')",
+            "DELETE OpeIns WHERE OpeIns_Cve IN ('193001', '193002', '293001')",
             "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uan, OpeIns_Pco, OpeIns_Pan, OpeIns_Tip) VALUES ('193001', 'FIDEO', 'KG', 3, 3, '1')",
             "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uan, OpeIns_Pco, OpeIns_Pan, OpeIns_Tip) VALUES ('193002', 'ARROZ', 'KG', 0.5, 0.5, '1')",
+            "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_Des, OpeIns_Uan, OpeIns_Pco, OpeIns_Pan, OpeIns_Tip) VALUES ('293001', 'COCINERO', 'HR', 5, 5, '2')",
             "DELETE OpeCdx WHERE OpeCdx_Cve IN ('593001', '593002')",
             "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('593001', '193001', 2, 0)",
             "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('593002', '193002', 4, 0)",
@@ -151,12 +153,13 @@ Public Class ProgramaTests
             frmCon.Dispose()
         End Try
     End Sub
-    ''' <summary>Double-clicks, in the lookup that the answer gets, the row of the grid whose aCve is given.</summary>
+    ''' <summary>Double-clicks, in the lookup that the answer gets, the row of the grid whose aCve is given; a lookup that stays open is closed.</summary>
     Private Shared Function Elige(ByVal strGrid As String, ByVal strCve As String) As Action(Of Form)
         Return Sub(f)
                    Dim grd = CType(f.Controls.Find(strGrid, True)(0), DataGrid)
                    grd.CurrentRowIndex = Fila(CType(grd.DataSource, DataView), strCve)
                    Evento(grd, "OnDoubleClick")
+                   If f.Visible Then f.Close()
                End Sub
     End Function
 
@@ -203,28 +206,56 @@ Public Class ProgramaTests
     End Sub
 
     <Fact>
-    Public Sub A_grouping_adds_its_recipes_at_their_cost()
+    Public Sub A_grouping_taken_after_a_recipe_lookup_adds_its_recipes_at_their_cost_with_supervision()
         Siembra()
+        ' The rice dish also takes an hour of labour, with 10 % supervision on it.
+        Ejecuta("UPDATE OpeRec SET OpeRec_Man = 10 WHERE OpeRec_Cve = '593002';" & vbLf &
+                "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('593002', '293001', 1, 0)")
         Dim strCve As String = "2026" & Format(Folio() + 1, "000000")
         Dim frm = Alta()
         Try
             Escribe(frm.txtCli, "93001")
+            Responde(Sub() frm.mnuConRec.PerformClick(), Elige("grdIns", "593001"))
+            Escribe(frm.txtCan, "2")
             Responde(Sub() frm.mnuConAgr.PerformClick(), Elige("grdAgr", "G930"))
-            Assert.Equal("2", frm.lblReg.Text)
-            ' 10 soups at 6.00 and 20 rice dishes at 2.00.
-            Assert.Equal("100.00", frm.lblSub.Text)
-            Assert.Equal("116.00", frm.lblTot.Text)
+            Assert.Equal("3", frm.lblReg.Text)
+            ' 2 soups at 12.50, then 10 soups at 6.00 and 20 rice dishes at 2.00 + 5.00 + 0.50.
+            Assert.Equal("235.00", frm.lblSub.Text)
+            Assert.Equal("272.60", frm.lblTot.Text)
             Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
         Finally
             frm.Dispose()
         End Try
         Dim lin = Lineas(strCve)
-        Assert.Equal(2, lin.Rows.Count)
-        Assert.Equal("593001", lin.Rows(0)("OpeMpp_Ins"))
-        Assert.Equal(10D, CDec(lin.Rows(0)("OpeMpp_Can")))
-        Assert.Equal(6D, CDec(lin.Rows(0)("OpeMpp_Uni")))
-        Assert.Equal(20D, CDec(lin.Rows(1)("OpeMpp_Can")))
-        Assert.Equal(2D, CDec(lin.Rows(1)("OpeMpp_Uni")))
+        Assert.Equal(3, lin.Rows.Count)
+        Assert.Equal("593001", lin.Rows(1)("OpeMpp_Ins"))
+        Assert.Equal(10D, CDec(lin.Rows(1)("OpeMpp_Can")))
+        Assert.Equal(6D, CDec(lin.Rows(1)("OpeMpp_Uni")))
+        Assert.Equal(20D, CDec(lin.Rows(2)("OpeMpp_Can")))
+        Assert.Equal(7.5D, CDec(lin.Rows(2)("OpeMpp_Uni")))
+    End Sub
+
+    <Fact>
+    Public Sub A_dollar_programme_shows_catalogue_prices_and_grouping_costs_in_dollars_and_stores_them_in_pesos()
+        Siembra()
+        modVecFac = Parametros(4, 29)
+        modTca = 20
+        Dim strCve As String = "2026" & Format(Folio() + 1, "000000")
+        Dim frm = Alta()
+        Try
+            Escribe(frm.txtCli, "93001")
+            Escribe(frm.txtRec, "93001")
+            ' 12.50 pesos at 20 to the dollar.
+            Assert.Equal("0.6250", frm.txtUni.Text)
+            Escribe(frm.txtCan, "4")
+            Responde(Sub() frm.mnuConAgr.PerformClick(), Elige("grdAgr", "G930"))
+            ' 4 x 0.625 + 10 x 0.30 + 20 x 0.10 dollars.
+            Assert.Equal("7.50", frm.lblSub.Text)
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Equal({12.5D, 6D, 2D}, Lineas(strCve).Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMpp_Uni"))).ToArray)
     End Sub
 
     <Fact>
