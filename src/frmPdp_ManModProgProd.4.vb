@@ -127,6 +127,7 @@ Partial Public Class frmPdp_ManModProgProd
                     txtIva.Text = "0"
                 End Try
                 decTotIva = CDec(txtIva.Text)
+                Tipo_de_Cambio()
                 If radD.Checked = True Then
                     decTotIva = decTotIva / decTca
                 End If
@@ -167,6 +168,13 @@ Partial Public Class frmPdp_ManModProgProd
             If dasCdx IsNot Nothing Then
                 davCdx = New DataView()
                 davCdx = dasCdx.Tables("tblCdx").DefaultView()
+                ' The lines are stored in pesos and shown in dollars in dollar mode, as Save's
+                ' Convierte_a_Pesos takes them back.
+                If radD.Checked Then
+                    For Each drw As DataRow In datCdx.Rows
+                        drw("aUni") = drw("aUni") / decTca : drw("aExt") = drw("aExt") / decTca
+                    Next
+                End If
                 grdCdx.DataSource = davCdx
             End If
 

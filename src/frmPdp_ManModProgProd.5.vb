@@ -128,8 +128,12 @@ Partial Public Class frmPdp_ManModProgProd
                         lblUni.Text = ""
                     End Try
                     Try
-                        ' Column 11 holds the unit price; an unreadable value shows as 0.0000.
-                        txtUni.Text = Format(darRec.GetDecimal(11), "##0.0000")
+                        ' Column 11 holds the unit price in pesos, divided by the rate in dollar
+                        ' mode; an unreadable value shows as 0.0000.
+                        Tipo_de_Cambio()
+                        decUni = darRec.GetDecimal(11)
+                        If radD.Checked Then decUni = decUni / decTca
+                        txtUni.Text = Format(decUni, "##0.0000")
                     Catch exc As Exception
                         txtUni.Text = Format(0, "##0.0000")
                     End Try

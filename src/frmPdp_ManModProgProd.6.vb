@@ -192,6 +192,7 @@ Partial Public Class frmPdp_ManModProgProd
     Private Sub mnuConAgr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConAgr.Click
 
         Cursor.Current = Cursors.WaitCursor
+        modStaRep = 0
         Dim frm As New frmPdp_ConsultarAgrupaciones
         frm.ShowDialog()
         frm.Dispose()

@@ -421,6 +421,30 @@ Public Class ProgramaTests
     End Sub
 
     <Fact>
+    Public Sub Changing_a_dollar_programme_prices_a_recipe_in_dollars_and_takes_a_grouping_after_a_recipe_lookup()
+        Siembra()
+        Programa()
+        Ejecuta("UPDATE OpePdp SET OpePdp_Mon = '1', OpePdp_Tca = 20 WHERE OpePdp_Cve = '2026009301'")
+        modTca = 20
+        Dim frm = Cambio()
+        Try
+            Assert.Empty(Responde(Sub() Escribe(frm.txtFac, "9301")))
+            ' 3 x 12.50 + 5 x 8.00 pesos at 20 to the dollar.
+            Assert.Equal("3.88", frm.lblSub.Text)
+            Responde(Sub() frm.mnuConRec.PerformClick(), Elige("grdIns", "593002"))
+            ' 8.00 pesos at 20 to the dollar.
+            Assert.Equal("0.4000", frm.txtUni.Text)
+            Escribe(frm.txtCan, "5")
+            Responde(Sub() frm.mnuConAgr.PerformClick(), Elige("grdAgr", "G930"))
+            Assert.Equal("G930", modClaveGpo)
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Equal({12.5D, 8D, 8D}, Lineas("2026009301").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMpp_Uni"))).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub An_unknown_folio_opens_nothing()
         Siembra()
         Dim frm = Cambio()
