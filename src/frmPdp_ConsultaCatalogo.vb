@@ -101,6 +101,7 @@ Partial Public Class frmPdp_ConsultaCatalogo
         Else
             davCat.RowFilter = "CONVERT(aCve, 'System.String') LIKE '*" & strTxt & "*' OR CONVERT(aDes, 'System.String') LIKE '*" & strTxt & "*'"
         End If
+        grdCat.DataSource = Nothing : If davCat.Count > 0 Then grdCat.DataSource = davCat
         lblReg.Text = davCat.Count.ToString
     End Sub
 

@@ -74,12 +74,12 @@ Public Class frmPdp_ConsultarAgrupaciones
         Else
             davRag.RowFilter = "aCve = '" & Replace(CStr(davAgr(grdAgr.CurrentRowIndex)("aCve")), "'", "''") & "'"
         End If
-        grdRec.DataSource = Nothing : grdRec.DataSource = davRag
+        grdRec.DataSource = Nothing : If davRag.Count > 0 Then grdRec.DataSource = davRag
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         davAgr.RowFilter = "aCve LIKE '*" & Replace(txtNombre.Text.Trim, "'", "''") & "*'"
-        grdAgr.DataSource = Nothing : grdAgr.DataSource = davAgr
+        grdAgr.DataSource = Nothing : If davAgr.Count > 0 Then grdAgr.DataSource = davAgr
         Call Exhibe_recetas()
     End Sub
 

@@ -1175,9 +1175,8 @@ Private Sub Procesa_grid()
     ' Procesa el filtro en el DataView para los encabezados
     '
     Ejecuta_Filtro()    ' obtiene el filtro
-    grdDoc.DataSource = davDoc
     davDoc.RowFilter = strFiltro
-    grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
+    grdDoc.DataSource = Nothing : If davDoc.Count > 0 Then grdDoc.DataSource = davDoc
     modStrFiltro = strFiltro        ' se usa en reportes
 End Sub
 '

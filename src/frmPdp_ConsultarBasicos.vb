@@ -407,7 +407,7 @@ Public Class frmPdp_ConsultarBasicos
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdIns.DataSource = Nothing
-        grdIns.DataSource = davBas
+        If davBas.Count > 0 Then grdIns.DataSource = davBas
         lblReg.Text = davBas.Count.ToString
     End Sub
 

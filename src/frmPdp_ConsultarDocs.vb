@@ -88,9 +88,8 @@ Partial Public Class frmPdp_ConsultarDocs
 
     Private Sub Procesa_grid()
         Ejecuta_Filtro()
-        grdDoc.DataSource = davDoc
         davDoc.RowFilter = strFiltro
-        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
+        grdDoc.DataSource = Nothing : If davDoc.Count > 0 Then grdDoc.DataSource = davDoc
         modStrFiltro = strFiltro
     End Sub
 

@@ -323,7 +323,7 @@ Public Class frmPdp_ConsultarPlus
         Ejecuta_Proceso()
 
         grdIns.DataSource = Nothing
-        grdIns.DataSource = davIns
+        If davIns.Count > 0 Then grdIns.DataSource = davIns
 
         lblReg.Text = davIns.Count.ToString
 

@@ -797,9 +797,8 @@ Partial Public Class frmPdp_ConsultarProgProd
     End Sub
     Private Sub Procesa_grid()
         Ejecuta_Filtro()
-        grdDoc.DataSource = davDoc
         davDoc.RowFilter = strFiltro
-        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
+        grdDoc.DataSource = Nothing : If davDoc.Count > 0 Then grdDoc.DataSource = davDoc
         ' Saved in modStrFiltro so the report form can apply the same filter.
         modStrFiltro = strFiltro
     End Sub

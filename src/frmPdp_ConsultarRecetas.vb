@@ -565,7 +565,7 @@ L0:
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdIns.DataSource = Nothing
-        grdIns.DataSource = davRec
+        If davRec.Count > 0 Then grdIns.DataSource = davRec
         ' The count shown is the number of rows left after the filter.
         lblReg.Text = davRec.Count.ToString()
     End Sub

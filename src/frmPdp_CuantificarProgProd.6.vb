@@ -405,10 +405,12 @@ Partial Public Class frmPdp_CuantificarProgProd
             strCveAlm = ""
         End Try
 
+        grdCdx.DataSource = Nothing
         davCdxIns.RowFilter = ""
         If cmbAlm.SelectedIndex <> 0 Then
             davCdxIns.RowFilter = "aAlm = " & PreparaStr(strCveAlm)
         End If
+        If davCdxIns.Count > 0 Then grdCdx.DataSource = davCdxIns
 
         modAlmFil = strCveAlm
 

@@ -1052,9 +1052,8 @@ Public Class frmPdp_ManBorProgProd
         ' Descripción: Prepara las condiciones para exhibir los registros 
         '#################################################################################################
         Ejecuta_Filtro() ' Prepara el filtro
-        grdDoc.DataSource = davDoc 'Asigna la tabla de forma temporal antes de aplicar el filtro del datagrid
         davDoc.RowFilter = strFiltro
-        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
+        grdDoc.DataSource = Nothing : If davDoc.Count > 0 Then grdDoc.DataSource = davDoc
         modStrFiltro = strFiltro
     End Sub
     ''' <summary>

@@ -168,14 +168,10 @@ Partial Public Class frmPdp_ManRegCdx
 
         Ejecuta_Filtro()    'cargamos filtro
 
-        '--------------------------------------------------- ASOCIA EL DATAVIEW CON EL DATAGRID
-
-        grdDoc.DataSource = davDoc
-
         '--------------------------------------------------- APLICA EL FILTRO
 
         davDoc.RowFilter = strFiltro
-        grdDoc.DataSource = Nothing : grdDoc.DataSource = davDoc
+        grdDoc.DataSource = Nothing : If davDoc.Count > 0 Then grdDoc.DataSource = davDoc
 
         ' The applied filter is kept in modStrFiltro for use outside this form.
         modStrFiltro = strFiltro

@@ -317,7 +317,7 @@ Partial Public Class frmPdp_Recetario
     Private Sub Procesa_grid()
         Call Ejecuta_Proceso()
         grdIns.DataSource = Nothing
-        grdIns.DataSource = davRec
+        If davRec.Count > 0 Then grdIns.DataSource = davRec
         lblRec.Text = davRec.Count.ToString()
     End Sub
 

@@ -87,12 +87,12 @@ Public Class AgrupacionesTests
                      frm.txtNombre.Text = "ZZZ"
                      frm.txtNombre.Text = ""
                      intCuentas.Add(frm.grdAgr.VisibleRowCount)
-                     frm.grdAgr.CurrentRowIndex = Fila(davAgr, "BANQUETE")
+                     frm.grdAgr.CurrentRowIndex = Fila(davAgr, "DESAYUNO")
                      Evento(frm.grdAgr, "OnDoubleClick")
                  End Sub))
         frm.Dispose()
         Assert.Equal({2, 2, 1, 2}, intCuentas.ToArray())
-        Assert.Equal("BANQUETE", modClaveGpo)
+        Assert.Equal("DESAYUNO", modClaveGpo)
         frm = New frmPdp_ConsultarAgrupaciones
         Assert.Single(Responde(Sub() frm.ShowDialog()))
         frm.Dispose()
@@ -112,7 +112,9 @@ Public Class AgrupacionesTests
                      strClaves.Add(CStr(dav.Cast(Of DataRowView).All(Function(r) CStr(r("aCve")).StartsWith("2")) And Fila(dav, "200201") <> -1))
                      frm.txtNombre.Text = "PARRIL"
                      strClaves.Add(String.Join(",", dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aCve")).Trim)))
-                     frm.grdIns.CurrentRowIndex = 0
+                     frm.txtNombre.Text = "zzz"
+                     frm.txtNombre.Text = ""
+                     frm.grdIns.CurrentRowIndex = Fila(dav, "200202")
                      frm.InsertarToolStripButton.PerformClick()
                  End Sub))
         frm.Dispose()

@@ -115,6 +115,8 @@ Public Class CatalogosTests
             frm.txtNombre.Text = "fria"
             Assert.Equal(1, Lista(frm).Count)
             Assert.Equal("1", frm.lblReg.Text)
+            frm.txtNombre.Text = "zzz"
+            frm.txtNombre.Text = ""
             Elige(frm, "021")
             Assert.False(frm.Visible)
         Finally

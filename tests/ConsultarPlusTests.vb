@@ -75,7 +75,7 @@ Public Class ConsultarPlusTests
             Assert.Equal(New String() {"735", "73501", "73502"}, Plus(frm))
             Assert.Equal("2", frm.lblPlu.Text)
             frm.txtNombre.Text = "CAFEZ"        ' matches nothing
-            Assert.Empty(Plus(frm))
+            Assert.Equal("0", frm.lblReg.Text)
             frm.txtNombre.Text = ""
             Assert.Equal(Plus(frm).Count, frm.grdIns.VisibleRowCount)
             frm.radC1.Checked = True        ' levels only
@@ -95,6 +95,8 @@ Public Class ConsultarPlusTests
         modClaveIns = "X"
         Dim frm = Abre()
         Try
+            frm.txtNombre.Text = "CAFEZ"        ' matches nothing, then cleared
+            frm.txtNombre.Text = ""
             frm.grdIns.CurrentRowIndex = Plus(frm).IndexOf("73502")
             Evento(frm.grdIns, "OnDoubleClick")
             Assert.Equal("73502", modClaveIns)

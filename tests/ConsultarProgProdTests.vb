@@ -97,12 +97,12 @@ Public Class ConsultarProgProdTests
             Assert.Equal("2026000101", CStr(Programas(frm)(0)("aCve")).Trim)
             frm.txtFactura.Text = ""
             Assert.Equal(2, Programas(frm).Count)
-            ' A filter that matches nothing, cleared: the list shows its rows again and a click shows the row.
+            ' A filter that matches nothing, cleared: the list shows its rows again and a click on the second shows it.
             frm.txtNombre.Text = "zzz"
-            Assert.Equal(0, Programas(frm).Count)
+            Assert.Equal(0, frm.grdDoc.VisibleRowCount)
             frm.txtNombre.Text = ""
-            Elige(frm, "2026000101")
-            Assert.Equal("000101", frm.txtFac.Text)
+            Elige(frm, "2026000102")
+            Assert.Equal("000102", frm.txtFac.Text)
         Finally
             frm.Dispose()
         End Try

@@ -140,9 +140,9 @@ Public Class ConsultarRecetasTests
         Dim frm = Abre()
         Try
             frm.txtNombre.Text = "sopaz"        ' matches nothing
-            frm.txtNombre.Text = "sopa"
-            Assert.Equal(1, frm.grdIns.VisibleRowCount)
-            frm.grdIns.CurrentRowIndex = 0
+            frm.txtNombre.Text = ""
+            Assert.Equal(2, frm.grdIns.VisibleRowCount)
+            frm.grdIns.CurrentRowIndex = 1
             Evento(frm.grdIns, "OnDoubleClick")
             Assert.False(frm.Visible)
         Finally

@@ -254,7 +254,7 @@ Public Class CuantificarTests
         Dim frm As New frmPdp_ConsultarDocs
         Try
             Assert.Empty(Responde(Sub() frm.Show()))
-            Assert.Equal(0, CType(frm.grdDoc.DataSource, DataView).Count)
+            Assert.Equal(0, frm.grdDoc.VisibleRowCount)
             Assert.Equal("No hay documentos", Responde(Sub() frm.ImprimirToolStripButton.PerformClick()).Single().Split(":"c)(1).Trim)
         Finally
             frm.Dispose()

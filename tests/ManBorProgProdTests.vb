@@ -58,7 +58,7 @@ Public Class ManBorProgProdTests
             Assert.Equal(0, frm.grdDoc.CurrentRowIndex)
             textos = Responde(Sub() frm.BorrarToolStripButton.PerformClick(), Boton("Yes"))
             ' The list is reloaded without it.
-            Assert.Equal(-1, Fila(CType(frm.grdDoc.DataSource, DataView), "2026000202"))
+            Assert.Equal(0, frm.grdDoc.VisibleRowCount)
         Finally
             frm.Dispose()
         End Try
@@ -111,6 +111,8 @@ Public Class ManBorProgProdTests
         IO.File.Delete(strArchivo)
         Dim frm = Abre()
         Try
+            frm.txtFactura.Text = "9"           ' matches nothing, then cleared
+            frm.txtFactura.Text = ""
             Elige(frm, "2026000202")
             Assert.Equal("40.00", frm.lblSub.Text)
             Responde(Sub() frm.ImprimirToolStripButton.PerformClick())
