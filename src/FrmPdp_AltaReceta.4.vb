@@ -427,6 +427,7 @@ Partial Public Class frmPdp_AltaReceta
         ' A CurrentRowIndex of -1 means no row is selected, so nothing is deleted.
         If Me.grdCdx.CurrentRowIndex <> -1 Then
             davCdx.Delete(grdCdx.CurrentRowIndex)
+            grdCdx.DataSource = Nothing : grdCdx.DataSource = davCdx
             Calcula_total()
             btnBorrar.Visible = False
             btnGrabar.Visible = False

@@ -352,6 +352,7 @@ Partial Public Class frmPdp_AltaBas
             ' The row is removed from the view at the grid's current position, and the totals are
             ' recomputed right after.
             davCdx.Delete(grdCdx.CurrentRowIndex)
+            grdCdx.DataSource = Nothing : grdCdx.DataSource = davCdx
             Calcula_total()
             btnBorrar.Visible = False
             btnGrabar.Visible = False

@@ -207,6 +207,27 @@ Public Class RecetasTests
     End Sub
 
     <Fact>
+    Public Sub Deleting_a_recipes_last_line_then_adding_one_stores_the_right_lines()
+        Siembra()
+        Dim frm = Receta()
+        Try
+            frm.txtRec.Text = "00001"
+            frm.grdCdx.CurrentRowIndex = 2
+            Evento(frm.grdCdx)
+            Assert.Equal("200001", frm.txtTipIns.Text & frm.txtIns.Text)
+            frm.btnBorrar.PerformClick()
+            Renglon(frm, "100002", "5", "0")
+            Assert.Equal("3", frm.lblReg.Text)
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Dim cdx = Consulta("SELECT OpeCdx_Ins, OpeCdx_Vol FROM OpeCdx WHERE OpeCdx_Cve = '500001' ORDER BY OpeCdx_Ins")
+        Assert.Equal({"100002", "400001", "400002"}, cdx.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim).ToArray())
+        Assert.Equal({5D, 2D, 1D}, cdx.Rows.Cast(Of DataRow).Select(Function(r) CDec(r(1))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Deleting_a_recipe_asks_and_removes_it_with_its_lines()
         Siembra()
         Dim frm = Receta()
