@@ -317,7 +317,7 @@ Partial Public Class frmPdp_AltaBas
                 picBas.Hide()
                 imgImagen.Dispose()
             End If
-            imgImagen = Image.FromFile(modPathRecetas + "\" & cmbBas.SelectedItem)
+            imgImagen = Image.FromFile(modPathRecetas & IO.Path.DirectorySeparatorChar & cmbBas.SelectedItem)
             picBas.Image = imgImagen
             picBas.Show()
         Catch ex As Exception

@@ -403,7 +403,7 @@ Partial Public Class frmPdp_AltaReceta
             End If
             ' A missing file or empty selection is swallowed by the Catch. In that case the box
             ' stays hidden when an image had been shown before.
-            imgImagen = Image.FromFile(modPathRecetas + "\" & cmbRec.SelectedItem)
+            imgImagen = Image.FromFile(modPathRecetas & IO.Path.DirectorySeparatorChar & cmbRec.SelectedItem)
             Me.picRec.Image = imgImagen
             Me.picRec.Show()
         Catch e As Exception

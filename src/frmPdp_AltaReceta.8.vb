@@ -80,6 +80,7 @@ Partial Public Class frmPdp_AltaReceta
     Private Sub SelecciónToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelecciónToolStripButton.Click
         modIns = CInt(txtTipRec.Text & txtRec.Text)
         modDes = txtDes.Text
+        Asignar_VecSel()
         Dim frmLocal As New frmPdp_AsignarSel
         frmLocal.ShowDialog()
         frmLocal.Dispose()
@@ -101,7 +102,7 @@ Partial Public Class frmPdp_AltaReceta
         If dlgFoto.ShowDialog() = DialogResult.OK Then
             Dispose_Imagen()
             strImg = txtTipRec.Text & txtRec.Text & ".jpg"
-            FileCopy(dlgFoto.FileName, modPathRecetas & "" & strImg)
+            FileCopy(dlgFoto.FileName, modPathRecetas & IO.Path.DirectorySeparatorChar & strImg)
             Proceso_CargarLogos()
             cmbRec.SelectedItem = strImg
         End If

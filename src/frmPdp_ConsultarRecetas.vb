@@ -1131,7 +1131,7 @@ L0:
 
                     ' Cargar_Imagen writes into dr1, so it has to run while dr1 still points at
                     ' this recipe.
-                    strNomImg = dr1("aImg")
+                    strNomImg = dr1("aImg") & ""
                     Call Cargar_Imagen()
                     If decPorCto1 = 0 Then
                         dr1("aVi1") = 0

@@ -196,6 +196,10 @@ Partial Public Class frmPdp_Recetario
         Else
             txtTip.Text = Mid(modClaveIns, 1, 1)
             txtIns.Text = Mid(modClaveIns, 2)
+            strClaveIns = modClaveIns
+            Call Leer_Ins()
+            Call Proceso_Filtrar()
+            txtGpo.Focus()
         End If
     End Sub
 
@@ -209,6 +213,10 @@ Partial Public Class frmPdp_Recetario
         Else
             txtTip.Text = Mid(modClaveBas, 1, 1)
             txtIns.Text = Mid(modClaveBas, 2)
+            strClaveIns = modClaveBas
+            Call Leer_Ins()
+            Call Proceso_Filtrar()
+            txtGpo.Focus()
         End If
     End Sub
 
@@ -307,7 +315,7 @@ Partial Public Class frmPdp_Recetario
         End If
         Try
             If strNomJpg.Trim <> "" Then
-                imgImagen = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(modPathRecetas & "\" & strNomJpg.Trim)))
+                imgImagen = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(modPathRecetas & IO.Path.DirectorySeparatorChar & strNomJpg.Trim)))
                 pic.Image = imgImagen
             End If
         Catch ex As Exception
@@ -552,7 +560,7 @@ Partial Public Class frmPdp_Recetario
         Call Costea_Basicos(datCdxRec2, "aDin", "aUin")
         For Each dr2 In datCdxRec2.Rows
             Try
-                dr2("aJpg") = IO.File.ReadAllBytes(modPathRecetas & "\" & CStr(dr2("aImg")).Trim)
+                dr2("aJpg") = IO.File.ReadAllBytes(modPathRecetas & IO.Path.DirectorySeparatorChar & CStr(dr2("aImg")).Trim)
             Catch ex As Exception
             End Try
         Next

@@ -194,6 +194,25 @@ Public Class ConsultarRecetasTests
         Assert.Equal(2, tablas(0).Rows.Count)
         Assert.Contains("cyrRecetasPreVta2.rpt", textos(1))
     End Sub
+
+    <Fact>
+    Public Sub A_recipe_without_picture_gets_its_prices_at_the_target_cost()
+        Siembra()
+        ' No picture is saved as NULL; the soup costs 15.5: 15.5 × 100 / 50 × 1.16 = 35.96.
+        Ejecuta("UPDATE OpeRec SET OpeRec_Img = NULL, OpeRec_Pc1 = 50 WHERE OpeRec_Cve = '500002'")
+        modStaRep = 1
+        modRepRec = 6
+        Dim textos As New List(Of String), tablas As New List(Of DataTable)
+        Dim frm = Abre()
+        Try
+            Assert.Equal(35.96D, Math.Round(CDec(Receta(frm, "500002")("aVi1")), 2))
+            Responde(Sub() frm.ImprimirToolStripButton.PerformClick(), Visor(textos, tablas))
+        Finally
+            frm.Dispose()
+        End Try
+        Dim sopa = tablas(0).Rows.Cast(Of DataRow).First(Function(r) CStr(r("aCve")).Trim = "500002")
+        Assert.Equal(35.96D, Math.Round(CDec(sopa("aVi1")), 2))
+    End Sub
 End Class
 
 Public Class ConsultarBasicosTests

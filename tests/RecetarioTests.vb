@@ -88,6 +88,30 @@ Public Class RecetarioTests
     End Sub
 
     <Fact>
+    Public Sub The_input_and_basic_menus_filter_on_the_last_pick()
+        Dim frm = Abre()
+        Dim elige = Sub(mnu As MenuItem, strCve As String)
+                        Responde(Sub() mnu.PerformClick(),
+                                 Sub(f)
+                                     Dim grd = CType(f.Controls.Find("grdIns", True)(0), DataGrid)
+                                     grd.CurrentRowIndex = Fila(CType(grd.DataSource, DataView), strCve)
+                                     Evento(grd, "OnDoubleClick")
+                                 End Sub)
+                    End Sub
+        Try
+            ' The stove 300001 and the dough 400001 share the code 00001.
+            elige(frm.mnuIns, "300001")
+            Assert.Equal({"500002"}, Claves(frm.grdIns))
+            elige(frm.mnuBas, "400001")
+            Assert.Equal({"500001"}, Claves(frm.grdIns))
+            elige(frm.mnuIns, "300001")
+            Assert.Equal({"500002"}, Claves(frm.grdIns))
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Clicking_a_recipe_and_then_its_basic_shows_their_lines_and_pictures()
         Dim frm = Abre()
         Try

@@ -42,8 +42,8 @@ Public Class RecetasTests
         Return "INSERT INTO OpeCdx (OpeCdx_Cve, OpeCdx_Ins, OpeCdx_Vol, OpeCdx_Pde) VALUES ('" & strCve & "', '" & strIns & "', " & Str(decVol) & ", " & Str(decPde) & ")"
     End Function
 
-    Private Shared Sub Tecla(ByVal ctl As Control, ByVal tecla As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(tecla)})
+    Private Shared Sub Tecla(ByVal ctl As Control, ByVal tecla As Keys, Optional ByVal strEvento As String = "OnKeyDown")
+        GetType(Control).GetMethod(strEvento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New KeyEventArgs(tecla)})
     End Sub
 
     Private Shared Function Receta() As frmPdp_AltaReceta
@@ -230,12 +230,9 @@ Public Class RecetasTests
         Siembra()
         modPathRecetas = IO.Path.Combine(IO.Path.GetTempPath(), "recetas" & modstrBDOpe)
         IO.Directory.CreateDirectory(modPathRecetas)
-        ' Listed from the folder; read by Mono's GDI+ with the program's "\" taken literally.
-        For Each strJpg In {IO.Path.Combine(modPathRecetas, "pastel.jpg"), modPathRecetas & "\pastel.jpg"}
-            Using bmp As New Bitmap(8, 8)
-                bmp.Save(strJpg, Imaging.ImageFormat.Jpeg)
-            End Using
-        Next
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(IO.Path.Combine(modPathRecetas, "pastel.jpg"), Imaging.ImageFormat.Jpeg)
+        End Using
         Dim frm = Receta()
         Try
             Assert.Equal({"pastel.jpg"}, frm.cmbRec.Items.Cast(Of String).ToArray())
@@ -252,6 +249,40 @@ Public Class RecetasTests
             frm.ImagenToolStripButton1.PerformClick()
             Assert.Null(frm.picRec.Image)
             Assert.Equal("", frm.cmbRec.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_basic_picture_shows_and_a_recipe_photo_is_copied_into_the_pictures_folder()
+        Siembra()
+        modPathRecetas = IO.Path.Combine(IO.Path.GetTempPath(), "fotos" & modstrBDOpe)
+        IO.Directory.CreateDirectory(modPathRecetas)
+        Dim strFoto = IO.Path.Combine(IO.Path.GetTempPath(), "foto" & modstrBDOpe & ".jpg")
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(IO.Path.Combine(modPathRecetas, "masa.jpg"), Imaging.ImageFormat.Jpeg)
+            bmp.Save(strFoto, Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim bas As New frmPdp_AltaBas
+        Try
+            Assert.Empty(Responde(Sub() bas.Show()))
+            bas.txtBas.Text = "00001"
+            bas.cmbBas.SelectedItem = "masa.jpg"
+            Assert.NotNull(bas.picBas.Image)
+        Finally
+            bas.Dispose()
+        End Try
+        Dim frm = Receta()
+        Try
+            frm.txtRec.Text = "00002"
+            ' The open dialog: the photo's name typed in, then Open.
+            Responde(Sub() frm.FotoStripButton3.PerformClick(),
+                     Sub(f)
+                         f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = strFoto
+                         f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                     End Sub)
+            Assert.Contains("500002.jpg", frm.cmbRec.Items.Cast(Of String))
         Finally
             frm.Dispose()
         End Try
@@ -285,6 +316,50 @@ Public Class RecetasTests
             frm.Dispose()
         End Try
         Assert.StartsWith("1100000000", CStr(Valor("SELECT OpeRec_Sel FROM OpeRec WHERE OpeRec_Cve = '500001'")))
+    End Sub
+
+    <Fact>
+    Public Sub Opening_the_selection_dialog_keeps_the_screens_ticks()
+        Siembra()
+        Ejecuta("UPDATE OpeRec SET OpeRec_Sel = '1100000000' WHERE OpeRec_Cve = '500001'")
+        Dim frm = Receta()
+        Try
+            frm.txtRec.Text = "00001"
+            frm.CheckBox2.Checked = False
+            Assert.Single(Responde(Sub() frm.SelecciónToolStripButton.PerformClick()))
+            Assert.True(frm.CheckBox1.Checked)
+            Assert.False(frm.CheckBox2.Checked)
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.StartsWith("1000000000", CStr(Valor("SELECT OpeRec_Sel FROM OpeRec WHERE OpeRec_Cve = '500001'")))
+    End Sub
+
+    <Fact>
+    Public Sub Escape_in_the_name_drops_the_basic_or_recipe_being_edited()
+        Siembra()
+        Dim bas As New frmPdp_AltaBas
+        Try
+            Assert.Empty(Responde(Sub() bas.Show()))
+            bas.txtBas.Text = "00001"
+            Assert.Equal("MASA", bas.txtDes.Text)
+            Tecla(bas.txtDes, Keys.Escape, "OnKeyUp")
+            Assert.Equal("", bas.txtBas.Text)
+            Assert.True(bas.txtBas.Enabled)
+        Finally
+            bas.Dispose()
+        End Try
+        Dim frm = Receta()
+        Try
+            frm.txtRec.Text = "00001"
+            Tecla(frm.txtDes, Keys.Escape, "OnKeyUp")
+            Assert.Equal("", frm.txtRec.Text)
+            Assert.Equal("", frm.txtDes.Text)
+            Assert.True(frm.txtRec.Enabled)
+        Finally
+            frm.Dispose()
+        End Try
     End Sub
 
     <Fact>
