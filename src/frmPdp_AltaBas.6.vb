@@ -259,6 +259,7 @@ Partial Public Class frmPdp_AltaBas
         ' Both text boxes must combine into digits that CInt accepts.
         modIns = CInt(txtTipBas.Text + txtBas.Text)
         modDes = txtDes.Text
+        Asignar_VecSel()
         Dim frm As New frmPdp_AsignarSel
         frm.ShowDialog()
         frm.Dispose()

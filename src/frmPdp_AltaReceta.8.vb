@@ -104,7 +104,7 @@ Partial Public Class frmPdp_AltaReceta
             strImg = txtTipRec.Text & txtRec.Text & ".jpg"
             FileCopy(dlgFoto.FileName, modPathRecetas & IO.Path.DirectorySeparatorChar & strImg)
             Proceso_CargarLogos()
-            cmbRec.SelectedItem = strImg
+            cmbRec.SelectedItem = txtTipRec.Text & txtRec.Text & ".jpg"
         End If
         dlgFoto.Dispose()
     End Sub

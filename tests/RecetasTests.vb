@@ -303,7 +303,7 @@ Public Class RecetasTests
                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = strFoto
                          f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
                      End Sub)
-            Assert.Contains("500002.jpg", frm.cmbRec.Items.Cast(Of String))
+            Assert.Equal("500002.jpg", frm.cmbRec.SelectedItem)
         Finally
             frm.Dispose()
         End Try
@@ -343,6 +343,19 @@ Public Class RecetasTests
     Public Sub Opening_the_selection_dialog_keeps_the_screens_ticks()
         Siembra()
         Ejecuta("UPDATE OpeRec SET OpeRec_Sel = '1100000000' WHERE OpeRec_Cve = '500001'")
+        Ejecuta("UPDATE OpeBas SET OpeBas_Sel = '1100000000' WHERE OpeBas_Cve = '400001'")
+        Dim bas As New frmPdp_AltaBas
+        Try
+            Assert.Empty(Responde(Sub() bas.Show()))
+            bas.txtBas.Text = "00001"
+            bas.CheckBox2.Checked = False
+            Assert.Single(Responde(Sub() bas.SelecciónSkusToolStripButton.PerformClick()))
+            Assert.False(bas.CheckBox2.Checked)
+            Assert.Empty(Responde(Sub() bas.GuardarToolStripButton.PerformClick()))
+        Finally
+            bas.Dispose()
+        End Try
+        Assert.StartsWith("1000000000", CStr(Valor("SELECT OpeBas_Sel FROM OpeBas WHERE OpeBas_Cve = '400001'")))
         Dim frm = Receta()
         Try
             frm.txtRec.Text = "00001"
