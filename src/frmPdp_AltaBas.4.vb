@@ -618,6 +618,8 @@ Partial Public Class frmPdp_AltaBas
         ' True adds a row and False updates the selected row. It is reset to True afterwards, so
         ' adding is the default.
         If bolNuevoCdx = True Then
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 With davCdx.AddNew()
                     .BeginEdit()
@@ -633,6 +635,7 @@ Partial Public Class frmPdp_AltaBas
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
+            grdCdx.DataSource = davCdx
         Else
             Try
                 davCdx(grdCdx.CurrentRowIndex()).Item("aIns") = strClaveIns.Trim()
@@ -652,8 +655,7 @@ Partial Public Class frmPdp_AltaBas
     Private Sub Calcula_total()
         intReg = davCdx.Count.ToString()
         ' Rows are read by their place in davCdx and the grid cursor moves only when there are
-        ' rows: Mono's grid neither follows rows added to a list that was empty when bound nor lets
-        ' the cursor of an empty list move.
+        ' rows: Mono's grid does not let the cursor of an empty list move.
         If intReg > 0 Then grdCdx.CurrentRowIndex = 0
         decTot = 0
         For intI = 1 To intReg

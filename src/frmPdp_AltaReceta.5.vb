@@ -66,6 +66,8 @@ Partial Public Class frmPdp_AltaReceta
         cnnBDOpeCdx.ConnectionString = modstrcnnBDOpe
         cnnBDOpeCdx.Open()
 
+        ' Unbound while the rows are added, as in Registra_EnGrid.
+        grdCdx.DataSource = Nothing
         For intJd = 0 To davCdx2.Count - 1
 
             dr3 = dasCdx2.Tables("tblCdx2").Rows(intJd)
@@ -92,6 +94,7 @@ Partial Public Class frmPdp_AltaReceta
             Registra_CdxDupEnGrid()
 
         Next intJd
+        grdCdx.DataSource = davCdx
 
         cnnBDOpeCdx.Close() : cnnBDOpeCdx.Dispose()
 
@@ -147,6 +150,8 @@ Partial Public Class frmPdp_AltaReceta
 
         If bolNuevoCdx Then
 
+            ' Unbound while the row is added: Mono's DataGrid, bound, fails on the new row and then ignores every row change.
+            grdCdx.DataSource = Nothing
             Try
                 Dim drwCdx As DataRowView = davCdx.AddNew
 
@@ -164,6 +169,7 @@ Partial Public Class frmPdp_AltaReceta
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString())
             End Try
+            grdCdx.DataSource = davCdx
 
         Else
 

@@ -84,20 +84,24 @@ Public Class RecetasTests
                 frm.txtVol.Text = l(2)
                 Tecla(frm.txtVol, Keys.Enter)
             Next
-            ' 200 ML × 0.025 + 3 × 3 = 14 a batch, 2.8 a cup.
+            ' The second line's eggs go from 3 to 4: 200 ML × 0.025 + 4 × 3 = 17 a batch, 3.4 a cup.
+            frm.grdCdx.CurrentRowIndex = 1
+            Evento(frm.grdCdx)
+            frm.txtVol.Text = "4"
+            frm.btnGrabar.PerformClick()
             Assert.Equal("2", frm.lblReg.Text)
-            Assert.Equal("14.0000", frm.lblTotTot.Text)
-            Assert.Equal("2.8000", frm.lblTot.Text)
+            Assert.Equal("17.0000", frm.lblTotTot.Text)
+            Assert.Equal("3.4000", frm.lblTot.Text)
             Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
         Finally
             frm.Dispose()
         End Try
         Assert.Equal("BETUN", CStr(Valor("SELECT OpeBas_Des FROM OpeBas WHERE OpeBas_Cve = '400009'")).Trim)
         Assert.Equal(5D, CDec(Valor("SELECT OpeBas_Fr FROM OpeBas WHERE OpeBas_Cve = '400009'")))
-        Assert.Equal(2, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '400009'").Rows.Count)
+        Assert.Equal({4D, 200D}, Consulta("SELECT OpeCdx_Vol FROM OpeCdx WHERE OpeCdx_Cve = '400009' ORDER BY OpeCdx_Ins").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray())
         Dim claCto As New claseCostoBasico With {.ClaveBasico = "400009"}
         claCto.Calcular_CostoBasico()
-        Assert.Equal(14D, claCto.CostoBasico)
+        Assert.Equal(17D, claCto.CostoBasico)
     End Sub
 
     <Fact>
@@ -225,6 +229,31 @@ Public Class RecetasTests
         Dim cdx = Consulta("SELECT OpeCdx_Ins, OpeCdx_Vol FROM OpeCdx WHERE OpeCdx_Cve = '500001' ORDER BY OpeCdx_Ins")
         Assert.Equal({"100002", "400001", "400002"}, cdx.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim).ToArray())
         Assert.Equal({5D, 2D, 1D}, cdx.Rows.Cast(Of DataRow).Select(Function(r) CDec(r(1))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Changing_the_second_line_of_a_new_recipe_stores_it_on_that_line()
+        Siembra()
+        Dim frm = Receta()
+        Try
+            frm.txtRec.Text = "00010"
+            frm.txtDes.Text = "GALLETAS"
+            frm.txtUni.Text = "CAJA"
+            frm.cmbTip.SelectedIndex = 1
+            Renglon(frm, "100001", "250", "0")
+            Renglon(frm, "100002", "3", "0")
+            frm.grdCdx.CurrentRowIndex = 1
+            Evento(frm.grdCdx)
+            Assert.Equal("100002", frm.txtTipIns.Text & frm.txtIns.Text)
+            frm.txtVol.Text = "5"
+            frm.btnGrabar.PerformClick()
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Dim cdx = Consulta("SELECT OpeCdx_Ins, OpeCdx_Vol FROM OpeCdx WHERE OpeCdx_Cve = '500010' ORDER BY OpeCdx_Ins")
+        Assert.Equal({"100001", "100002"}, cdx.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim).ToArray())
+        Assert.Equal({250D, 5D}, cdx.Rows.Cast(Of DataRow).Select(Function(r) CDec(r(1))).ToArray())
     End Sub
 
     <Fact>
@@ -392,6 +421,10 @@ Public Class RecetasTests
             Assert.Equal("PASTEL", frm.txtDes.Text)
             Assert.Equal("3", frm.lblReg.Text)
             Assert.Equal("46.5000", frm.lblCtoUni.Text)
+            frm.grdCdx.CurrentRowIndex = 1      ' the cream, from 1 to 3
+            Evento(frm.grdCdx)
+            frm.txtVol.Text = "3"
+            frm.btnGrabar.PerformClick()
             frm.txtDes.Text = "PASTEL CHICO"
             Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
         Finally
@@ -399,6 +432,7 @@ Public Class RecetasTests
         End Try
         Assert.Equal("PASTEL CHICO", CStr(Valor("SELECT OpeRec_Des FROM OpeRec WHERE OpeRec_Cve = '500020'")).Trim)
         Assert.Equal(3, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '500020'").Rows.Count)
+        Assert.Equal(3D, CDec(Valor("SELECT OpeCdx_Vol FROM OpeCdx WHERE OpeCdx_Cve = '500020' AND OpeCdx_Ins = '400002'")))
         Assert.Equal(3, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '500001'").Rows.Count)
     End Sub
 
