@@ -74,11 +74,14 @@ Friend Module Escenario
     Public Function Responde(ByVal accion As Action, ByVal ParamArray respuestas() As Action(Of Form)) As List(Of String)
         Dim textos As New List(Of String)
         Dim abiertas As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        ' A window counts once it is still open at the next tick: a report window that prints and
+        ' closes itself in its own Load is no window the user answers.
+        Dim vistas As New HashSet(Of Form)
         Dim intSig As Integer = 0
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                     If frm.Visible AndAlso frm.Modal AndAlso Not abiertas.Contains(frm) Then
+                                     If frm.Visible AndAlso frm.Modal AndAlso Not abiertas.Contains(frm) AndAlso Not vistas.Add(frm) Then
                                          abiertas.Add(frm)
                                          Dim fld As FieldInfo = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                          textos.Add(frm.Text & ": " & If(fld Is Nothing, frm.Name, CStr(fld.GetValue(frm))))
