@@ -13,6 +13,10 @@ Friend Module Escenario
     End Function
 
     Public Sub Prepara()
+        ' What the last test's windows left is finalized now, while no window draws: Mono's finalizers
+        ' free a control's drawing buffers through Xlib, which is not safe while a window draws.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         modstrBDOpe = "BDOpe_" & strSufijo & "_2026"
         modstrcnnBDOpe = Cadena(modstrBDOpe)
         modstrBDSEG = "BDSeg_" & strSufijo
