@@ -334,6 +334,32 @@ Public Class ProgramaTests
         End Try
     End Sub
 
+    ' The field checks of Save and Print are compiled into the Release build only.
+    <Fact>
+    Public Sub An_unknown_VAT_table_is_refused_on_save_and_on_print_and_nothing_is_stored()
+        Siembra()
+        Ejecuta("DELETE OpeIva WHERE OpeIva_Clave = '9'")
+        Dim intFol As Integer = Folio()
+        Dim strCve As String = "2026" & Format(intFol + 1, "000000")
+        Dim frm = Alta()
+        Try
+            Escribe(frm.txtCli, "93001")
+            Receta(frm, "93001", "3")
+            frm.txtTabIva.Text = "9"
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+            Assert.Equal("No existe la tabla de iva", frm.ErrorProv.GetError(frm.txtIva))
+            frm.ErrorProv.SetError(frm.txtIva, "")
+            Assert.Empty(Responde(Sub() frm.ImprimirToolStripButton.PerformClick()))
+            Assert.Equal("No existe la tabla de iva", frm.ErrorProv.GetError(frm.txtIva))
+            Assert.Equal("1", frm.lblReg.Text)
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Equal(intFol, Folio())
+        Assert.Equal(0, Consulta("SELECT * FROM OpePdp WHERE OpePdp_Cve = '" & strCve & "'").Rows.Count)
+        Assert.Equal(0, Lineas(strCve).Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub Saving_and_printing_a_new_programme_previews_its_lines_and_logs_both()
         Siembra()
