@@ -90,7 +90,7 @@ Partial Public Class frmPdp_AltaInsEq
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If darSel IsNot Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
@@ -443,7 +443,7 @@ Partial Public Class frmPdp_AltaInsEq
         Finally
             cmdIesp.Dispose()
             dapIesp.Dispose()
-            darIesp.Close()
+            If darIesp IsNot Nothing Then darIesp.Close()
             cnnBDOpeIesp.Close()
             cnnBDOpeIesp.Dispose()
         End Try
