@@ -551,6 +551,12 @@ Partial Public Class frmPdp_AltaReceta
             ' tried from 00001 upward, so the lowest free code is the one assigned.
             strOpeRec = StrDup(5 - Len(intI.ToString.Trim), "0") & intI.ToString.Trim
             Existe_Rec()
+            If bolErrRec = True Then
+                txtRec.Focus()
+                cnnBDOpeRec.Close() 'Libera la base de datos
+                cnnBDOpeRec.Dispose()
+                Exit Sub
+            End If
             If bolExisteRec = False Then '¿está la clave en la base de datos?
                 ' Existe_Rec put the type digit in front of the code, so Mid from position 2 takes
                 ' the five-digit code back out. Assigning it raises txtRec_TextChanged.
@@ -727,11 +733,14 @@ Partial Public Class frmPdp_AltaReceta
         txtGpo.Focus()
     End Sub
 
+    Private bolErrRec As Boolean
+
     Private Sub Existe_Rec()
         ' 1ra. validación.-  Rescatar el detalle (maestro)
         strClaveRec = txtTipRec.Text & strOpeRec
         Try
             bolExisteRec = False
+            bolErrRec = False
             ' The key travels as a parameter, not as text in the query.
             strOpeRec = "SELECT * FROM OpeRec WHERE OpeRec_Cve = @Cve"
             cmdOpeRec = New SqlCommand(strOpeRec, cnnBDOpeRec)
@@ -743,6 +752,8 @@ Partial Public Class frmPdp_AltaReceta
                 bolExisteRec = True
             End If
         Catch ex As Exception
+            bolExisteRec = True
+            bolErrRec = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdOpeRec.Dispose()
@@ -750,7 +761,7 @@ Partial Public Class frmPdp_AltaReceta
             ' The caller runs this up to 99999 times on one open connection. A SqlConnection
             ' accepts only one open reader at a time, so the reader is closed after every check
             ' before the next ExecuteReader.
-            darOpeRec.Close()
+            If darOpeRec IsNot Nothing Then darOpeRec.Close()
         End Try
     End Sub
 
