@@ -626,7 +626,7 @@ Partial Public Class frmPdp_AltProgProd
                         ' value makes GetString throw, and only that field is blanked.
                         lblCli.Text = darProveedores.GetString(2).Trim()
                     Catch ex As Exception
-                        txtCli.Text = ""
+                        lblCli.Text = ""
                     End Try
                     Try
                         lblDom.Text = darProveedores.GetString(3).Trim()
