@@ -31,9 +31,9 @@ Partial Public Class frmPdp_AltProgProd
         Catch excX As Exception
             MessageBox.Show(excX.Message.ToString)
         Finally
-            cmdCiudades.Dispose()
+            If cmdCiudades IsNot Nothing Then cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try
@@ -209,6 +209,7 @@ Partial Public Class frmPdp_AltProgProd
         Catch exc As Exception
             decIva = 0
         End Try
+        Dim decTiva As Decimal = decIva
         If radD.Checked Then
             decIva = decIva * decTca
         End If
@@ -246,6 +247,7 @@ Partial Public Class frmPdp_AltProgProd
                 dapCompras.UpdateCommand = cmdUpd
                 strDatos = strCompras
                 Ejecuta_Comando(cmdUpd)
+                If Not bolComandoEjecutado Then Exit Sub
                 ' Registra_seguridad reads strTipo and strActividad, so both are set before the
                 ' call.
                 strTipo = "M"
@@ -287,13 +289,14 @@ Partial Public Class frmPdp_AltProgProd
                 cmdIns2.Parameters.AddWithValue("@Sub", CDec(lblSub.Text))
                 ' @Tiva takes the amount as typed. @Iva holds it multiplied by decTca in dollar
                 ' mode.
-                cmdIns2.Parameters.AddWithValue("@Tiva", CDec(txtIva.Text))
+                cmdIns2.Parameters.AddWithValue("@Tiva", decTiva)
                 cmdIns2.Parameters.AddWithValue("@P14", "0")
                 cmdIns2.Parameters.AddWithValue("@P15", "")
                 cmdIns2.Parameters.AddWithValue("@Fal", strFechaG2)
                 dapCompras.InsertCommand = cmdIns2
                 strDatos = strCompras
                 Ejecuta_Comando(cmdIns2)
+                If Not bolComandoEjecutado Then Exit Sub
                 strTipo = "A"
                 strActividad = "Alta: Prog Producción, " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
                 Registra_seguridad()
@@ -301,6 +304,7 @@ Partial Public Class frmPdp_AltProgProd
 
         Catch excU As Exception
             MessageBox.Show(excU.Message.ToString)
+            Exit Sub
         Finally
             dapCompras.Dispose()
         End Try
@@ -309,8 +313,8 @@ Partial Public Class frmPdp_AltProgProd
     End Sub
     ''' <summary>
     ''' Runs only in dollar mode, before the document is written, so the lines Grabar_Cdx inserts
-    ''' carry pesos. Each aUni is multiplied by decTca (2.5 × 19 = 47.5). aExt and aIva keep their
-    ''' values. Rows are taken by position in tblCdx, up to the count of davCdx.
+    ''' carry pesos. Each aUni and aIva is multiplied by decTca (2.5 × 19 = 47.5). aExt keeps its
+    ''' value. Rows are taken by position in tblCdx, up to the count of davCdx.
     ''' </summary>
     Private Sub Convierte_a_Pesos()
         Tipo_de_Cambio()
@@ -321,6 +325,7 @@ Partial Public Class frmPdp_AltProgProd
                     Try
                         strClaveRec = dr1.Item("aIns")
                         dr1.Item("aUni") = dr1.Item("aUni") * decTca
+                        dr1.Item("aIva") = dr1.Item("aIva") * decTca
                     Catch excC As Exception
                     End Try
                 Catch excC As Exception
@@ -370,16 +375,19 @@ Partial Public Class frmPdp_AltProgProd
             cnnBDOpe.Dispose()
         End Try
     End Sub
+    Private bolComandoEjecutado As Boolean
     ''' <summary>
     ''' The shared connection and the command are disposed on every exit, so the command cannot be
-    ''' reused. Callers cannot tell whether it failed.
+    ''' reused. bolComandoEjecutado tells callers whether it succeeded.
     ''' </summary>
     Private Sub Ejecuta_Comando(ByVal cmd As SqlCommand)
         Try
+            bolComandoEjecutado = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmd.Connection = cnnBDOpe
             cmd.ExecuteNonQuery()
+            bolComandoEjecutado = True
         Catch excJ As Exception
             MessageBox.Show(excJ.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

@@ -256,6 +256,8 @@ Public Class ProgramaTests
             frm.Dispose()
         End Try
         Assert.Equal({12.5D, 6D, 2D}, Lineas(strCve).Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMpp_Uni"))).ToArray)
+        ' The lines' VAT in pesos too: 16 % of 2.50, 3.00 and 2.00 dollars, at 20.
+        Assert.Equal({8D, 9.6D, 6.4D}, Lineas(strCve).Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMpp_Iva"))).ToArray)
     End Sub
 
     <Fact>
