@@ -505,6 +505,7 @@ Partial Public Class frmPdp_AltProgProd
                         intFolio = darOpe.GetInt32(13)
                     Catch Excep As System.Exception
                         strFolio = "0"
+                        intFolio = 0
                     End Try
                     intFolio = intFolio + 1
                     strFolio = intFolio.ToString
