@@ -330,6 +330,7 @@ Partial Public Class frmPdp_AltProgProd
 		End Try
 	End Sub
 	Private Sub Leer_decFr()
+		decFr = 1
 		Try
 			cnnBDOpe.ConnectionString = modstrcnnBDOpe
 			cnnBDOpe.Open()
