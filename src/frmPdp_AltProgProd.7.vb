@@ -22,6 +22,7 @@ Partial Public Class frmPdp_AltProgProd
         End Try
 
         FileOpen(1, Mid(CurDir(), 1, 2) & "\SierraDocs\" & strArch, OpenMode.Output)
+        Try
 
         Try
             Print(1, "CLAVES SIN RECETA O ALMACEN ASOCIADO  -  NO SE DESCONTARA DE INVENTARIOS")
@@ -69,12 +70,13 @@ Partial Public Class frmPdp_AltProgProd
             End Try
 
             strCveAlm = ""
+            strCveRec = ""
             ' A row with an empty key is neither posted nor listed.
             If strCveRef = "" Then
             Else
                 intK = 0
                 ' Every matching row is visited, so the last match sets the recipe and warehouse.
-                ' A match with a blank warehouse leaves the key unposted.
+                ' A match with a blank recipe or warehouse leaves the key unposted.
                 For intJ = 0 To davRef.Count - 1
                     If strCveRef = davRef.Item(intJ)("aCve") Then
                         Try
@@ -88,7 +90,7 @@ Partial Public Class frmPdp_AltProgProd
                             strCveAlm = ""
                         End Try
                         intK = 1
-                        If strCveAlm = "" Then
+                        If strCveAlm = "" Or strCveRec.Trim = "" Then
                             intK = 0
                         End If
 
@@ -120,7 +122,9 @@ Partial Public Class frmPdp_AltProgProd
             End If
         Next
         PBar1.Visible = False
+        Finally
         FileClose(1)
+        End Try
         Beep()
         If intKont > 0 Then
             MessageBox.Show("Se localizaron " & intKont.ToString & " claves sin receta o almacén asociado", "No se descontarán de inventarios", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
