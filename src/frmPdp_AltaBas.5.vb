@@ -7,6 +7,8 @@ Namespace NormeZa
 Partial Public Class frmPdp_AltaBas
     Inherits System.Windows.Forms.Form
 
+    Private bolActualizaOk As Boolean
+
     Private Sub Grabar_Cdx()
         Try
             cnnBDOpeCdx.ConnectionString = modstrcnnBDOpe
@@ -211,7 +213,7 @@ Partial Public Class frmPdp_AltaBas
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -234,6 +236,7 @@ Partial Public Class frmPdp_AltaBas
                         decPan = darIns.GetDecimal(5)
                         bolExisteIns = True
                     Catch ex As Exception
+                        decPan = 0
                         lblIns.Text = ""
                     End Try
                 Else
@@ -245,7 +248,7 @@ Partial Public Class frmPdp_AltaBas
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -305,7 +308,7 @@ Partial Public Class frmPdp_AltaBas
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If darBas IsNot Nothing Then darBas.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -349,7 +352,7 @@ Partial Public Class frmPdp_AltaBas
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -391,12 +394,12 @@ Partial Public Class frmPdp_AltaBas
                 dapIns.UpdateCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If Not bolActualizaOk Then Exit Sub
                 strTipo = "M"
                 strActividad = "Modificación: Básico, " & strClaveBas & ", " & txtDes.Text.Trim()
                 Registra_seguridad()
                 Beep()
             Else
-                bolExisteBas = True
                 byteImagen = 0
                 strIns = "INSERT INTO OpeBas VALUES (" + PreparaStr(strClaveBas) +
                         "," + PreparaStr(txtDes.Text.Trim()) +
@@ -411,6 +414,8 @@ Partial Public Class frmPdp_AltaBas
                 dapIns.InsertCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If Not bolActualizaOk Then Exit Sub
+                bolExisteBas = True
                 strTipo = "A"
                 strActividad = "Alta: Básico, " & strClaveBas & ", " & txtDes.Text.Trim()
                 Registra_seguridad()
@@ -444,6 +449,7 @@ Partial Public Class frmPdp_AltaBas
                 dapIns.DeleteCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If Not bolActualizaOk Then Exit Sub
                 strIns = "DELETE OpeCdx WHERE OpeCdx_Cve = " + PreparaStr(strClaveBas)
                 dapIns.DeleteCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
@@ -461,11 +467,13 @@ Partial Public Class frmPdp_AltaBas
     End Sub
 
     Private Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
