@@ -183,7 +183,7 @@ Partial Public Class frmPdp_AltaInsEq
                     decFco = CDec(Me.txtFco.Text)
                 Catch ex As Exception
                     Me.txtFco.Text = Format(1, "##0.0000")
-                    decFco = 0
+                    decFco = 1
                 End Try
                 Calcular_PrecioAnalisis()
 
