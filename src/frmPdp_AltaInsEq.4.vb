@@ -44,7 +44,7 @@ Partial Public Class frmPdp_AltaInsEq
         Finally
             Me.cmdUpc.Dispose()
             dapUpc.Dispose()
-            Me.darUpc.Close()
+            If Me.darUpc IsNot Nothing Then Me.darUpc.Close()
             cnnBDOpeUpc.Close()
             cnnBDOpeUpc.Dispose()
         End Try
@@ -168,7 +168,7 @@ Partial Public Class frmPdp_AltaInsEq
         If Len(txtUpc.Text.Trim()) = 0 Then
             txtUpc.Text = strClave
         End If
-        txtGpo.Text = StrDup(3 - Len(txtGpo.Text), "0") + txtGpo.Text.Trim()
+        txtGpo.Text = txtGpo.Text.Trim().PadLeft(3, "0"c)
 
         If modTca = 0 Then
             modTca = 1
@@ -197,6 +197,7 @@ Partial Public Class frmPdp_AltaInsEq
                 dapIns.UpdateCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolErrDatos Then Exit Sub
                 strTipo = "M"
                 strActividad = "Modificación: Insumo equipo, " & strClave & ", " & txtDes.Text.Trim
                 Registra_seguridad()
@@ -262,6 +263,10 @@ Partial Public Class frmPdp_AltaInsEq
                 dapIns.InsertCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolErrDatos Then
+                    bolExisteIns = False
+                    Exit Sub
+                End If
                 cnnBDOpe.ConnectionString = modstrcnnBDOpe
                 cnnBDOpe.Open()
                 'partidas
@@ -325,14 +330,17 @@ Partial Public Class frmPdp_AltaInsEq
                 dapIns.DeleteCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolErrDatos Then Exit Sub
                 strIns = "DELETE OpeIfi WHERE OpeIfi_Ins = " + PreparaStr(strClave)
                 dapIns.DeleteCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolErrDatos Then Exit Sub
                 strIns = "DELETE OpeCif WHERE OpeCif_Ins = " + PreparaStr(strClave)
                 dapIns.DeleteCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolErrDatos Then Exit Sub
 
                 strTipo = "B"
                 strActividad = "Baja: Insumo equipo, " & strClave & ", " & txtDes.Text.Trim
@@ -347,13 +355,17 @@ Partial Public Class frmPdp_AltaInsEq
         End If
     End Sub  'Fin de Proceso_borrar ************************************************************************************************************
 
+    Private bolErrDatos As Boolean
+
     Private Sub Actualiza_datos()
         Try
+            bolErrDatos = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
