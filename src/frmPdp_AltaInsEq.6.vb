@@ -20,6 +20,7 @@ Partial Public Class frmPdp_AltaInsEq
         intK = 0
 
         FileOpen(1, strTxt, OpenMode.Input)
+        Try
 
         cnnBDOpe.ConnectionString = modstrcnnBDOpe
         cnnBDOpe.Open()
@@ -129,12 +130,14 @@ Partial Public Class frmPdp_AltaInsEq
 
             End If
         Loop
+        Finally
         cnnBDOpe.Close()
         cnnBDOpe.Dispose()
         cnnBDOpeIns.Close()
         cnnBDOpeIns.Dispose()
 
         FileClose(1)
+        End Try
         Me.PBar1.Visible = False
 
     End Sub
@@ -184,6 +187,7 @@ Partial Public Class frmPdp_AltaInsEq
             Actualiza_datos2()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -273,6 +277,7 @@ Partial Public Class frmPdp_AltaInsEq
         Try
             Call Proceso_grabar()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
@@ -296,6 +301,8 @@ Partial Public Class frmPdp_AltaInsEq
             Try
                 Call Proceso_borrar()
             Catch ex As Exception
+                MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
         End If
 
