@@ -633,7 +633,7 @@ Partial Public Class frmPdp_AltaInsMo
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -816,6 +816,7 @@ Partial Public Class frmPdp_AltaInsMo
                 dapIns.UpdateCommand = New SqlClient.SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "M"
                 strActividad = "Modificación: Insumo mano de obra, " + strClave + ", " + txtDes.Text.Trim
                 Registra_seguridad()
@@ -883,6 +884,7 @@ Partial Public Class frmPdp_AltaInsMo
                 dapIns.InsertCommand = New SqlClient.SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
                 Actualiza_datos()
+                If bolError Then Exit Try
                 ' Actualiza_datos closed the connection. It is reopened once so that the 200
                 ' inserts below share it through Actualiza_datos2.
                 cnnBDOpe.ConnectionString = modstrcnnBDOpe
@@ -986,11 +988,13 @@ Partial Public Class frmPdp_AltaInsMo
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
+            bolError = False
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
