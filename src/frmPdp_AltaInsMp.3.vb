@@ -5,6 +5,8 @@ Namespace NormeZa
 Partial Public Class frmPdp_AltaInsMp
     Inherits System.Windows.Forms.Form
 
+    Private bolFallaIns As Boolean
+
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         strTxt = strPathDocs & "\Insumos.txt"
 
@@ -52,6 +54,7 @@ Partial Public Class frmPdp_AltaInsMp
         intK = 0
 
         'Abre el archivo txt 
+        Try
         FileOpen(1, strTxt, OpenMode.Input)
         cnnBDOpe.ConnectionString = modstrcnnBDOpe
         cnnBDOpe.Open()
@@ -159,14 +162,15 @@ Partial Public Class frmPdp_AltaInsMp
 
                 If bolExisteIns = False Then
                     Call Alta_Insumo() 'Aqui inserta en OpeIns e ifis
-                    intKont += 1
+                    If Not bolFallaIns Then intKont += 1
                 Else
                     Call Actualiza_Insumo()
-                    intAct += 1
+                    If Not bolFallaIns Then intAct += 1
                 End If
             End If
         End While
 
+        Finally
         'Cierra las conexiones.
         cnnBDOpe.Close()
         cnnBDOpe.Dispose()
@@ -175,9 +179,11 @@ Partial Public Class frmPdp_AltaInsMp
         'Cierra archivo txt y quita barra de progreso.
         FileClose(1)
         PBar1.Visible = False
+        End Try
     End Sub
 
     Private Sub Alta_Insumo()
+        bolFallaIns = False
         Try
             byteImagen = 0
 
@@ -192,6 +198,7 @@ Partial Public Class frmPdp_AltaInsMp
                 Call Grabar_Cif()
             Next
         Catch ex As Exception
+            bolFallaIns = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIns.Dispose()
@@ -199,6 +206,7 @@ Partial Public Class frmPdp_AltaInsMp
     End Sub
 
     Private Sub Actualiza_Insumo()
+        bolFallaIns = False
         Try
             strIns = "UPDATE OpeIns SET " & _
                         "OpeIns_Des = " & PreparaStr(strDes) & " " & _
@@ -218,6 +226,8 @@ Partial Public Class frmPdp_AltaInsMp
             strDatos = strIns
             Call Actualiza_datos2()
         Catch ex As Exception
+            bolFallaIns = True
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -344,6 +354,7 @@ Partial Public Class frmPdp_AltaInsMp
         Try
             Call Proceso_grabar()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
