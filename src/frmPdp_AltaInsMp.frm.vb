@@ -265,7 +265,7 @@ Partial Public Class frmPdp_AltaInsMp
                     ' Keys above intMaxSel are skipped so that ctrlSel is never indexed past the
                     ' controls set in Asignar_Sel. The first column must be a string for
                     ' GetString(0).
-                    If Val(strSel) <= intMaxSel Then
+                    If Val(strSel) >= 1 And Val(strSel) <= intMaxSel Then
                         ctrlSel(CInt(strSel)).Enabled = True
                     End If
                 Loop
@@ -275,7 +275,7 @@ Partial Public Class frmPdp_AltaInsMp
         Finally
             cmdSel.Dispose()
             dapSel.Dispose()
-            darSel.Close()
+            If Not darSel Is Nothing Then darSel.Close()
             cnnBDOpeSel.Close()
             cnnBDOpeSel.Dispose()
         End Try
@@ -597,7 +597,7 @@ Partial Public Class frmPdp_AltaInsMp
         Finally
             cmdIesp.Dispose()
             dapIesp.Dispose()
-            darIesp.Close()
+            If Not darIesp Is Nothing Then darIesp.Close()
             cnnBDOpeIesp.Close()
             cnnBDOpeIesp.Dispose()
         End Try
