@@ -171,7 +171,7 @@ Partial Public Class frmPdp_AltaInsMp
                 Catch ex As Exception
                     ' A factor that can't be parsed is shown as 1.
                     txtFco.Text = Format(CDec(1), "##0.0000")
-                    decFco = 0
+                    decFco = 1
                 End Try
                 ' Runs after the factor text has been normalised, so the division uses the
                 ' formatted value.
@@ -357,7 +357,7 @@ Partial Public Class frmPdp_AltaInsMp
 
     Private Sub grdSel2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSel2.Click, grdSel.Click
         If grdSel2.CurrentRowIndex <> -1 Then
-            grdSel2.Select(grdSel.CurrentRowIndex)
+            grdSel2.Select(grdSel2.CurrentRowIndex)
         End If
     End Sub
 
