@@ -25,8 +25,7 @@ Partial Public Class frmPdp_AltaReceta
                     If Mid(dr1("aIns"), 1, 1) = "4" Then
                         strClaveBas = dr1("aIns")
                         ' Leer_Bas must run first: it sets decFr and writes aDes/aUni into dr1,
-                        ' the current row. decFr is not reset here, so if no OpeBas row is found
-                        ' the factor from the previous base remains.
+                        ' the current row. If no OpeBas row is found, decFr is 1.
                         Leer_Bas()
                         Calcular_CostoUnitarioBasico()
                         ' If anything in this row fails, the inner Catch skips it and aPan keeps
@@ -79,6 +78,7 @@ Partial Public Class frmPdp_AltaReceta
     Private Sub Leer_Bas()
         Try
             bolExisteBas = False
+            decFr = 1
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             strBas = "SELECT * FROM OpeBas " + _
@@ -165,6 +165,7 @@ Partial Public Class frmPdp_AltaReceta
     ''' themselves bases contribute the aPan stored in the view; it is not recalculated here.
     ''' </summary>
     Private Sub Calcular_CostoUnitarioBasico()
+        decCtoBas = 0
         Try
             strCdxBas = "SELECT * FROM vwCdx WHERE aCve = " + PreparaStr(strClaveBas)
             dapCdxBas.SelectCommand = New SqlClient.SqlCommand(strCdxBas, cnnBDOpeCdx)
@@ -274,6 +275,7 @@ Partial Public Class frmPdp_AltaReceta
                         decPan = darIns.GetDecimal(5)
                         bolExisteIns = True
                     Catch e As System.Exception
+                        decPan = 0
                         Me.lblIns.Text = ""
                     End Try
                 Else
@@ -504,8 +506,7 @@ Partial Public Class frmPdp_AltaReceta
             Exit Sub
         End If
         Try
-            ' A non-numeric manual price is stored as 0 on insert. The UPDATE below writes the raw
-            ' text from txtPma instead.
+            ' A non-numeric manual price is stored as 0 on insert and on update.
             decPmi = txtPma.Text
         Catch e As System.Exception
             decPmi = 0
@@ -513,6 +514,7 @@ Partial Public Class frmPdp_AltaReceta
 
         ' Must run before the SQL is built, because both statements store modVecSel.
         Asignar_VecSel()
+        Dim bolCabeceraGrabada As Boolean = True
 
         If bolDup Then
             ' When duplicating, the recipe is always inserted under the key from the text boxes,
@@ -529,7 +531,7 @@ Partial Public Class frmPdp_AltaReceta
                 " ,OpeRec_Img = " + PreparaStr(cmbRec.Text.Trim) + _
                 " ,OpeRec_Pre = " + PreparaStr(txtPrep.Text.Trim) + _
                 " ,OpeRec_Tip = " + PreparaStr(cmbTip.SelectedIndex.ToString) + _
-                " ,OpeRec_Man = " + PreparaStr(txtPma.Text) + _
+                " ,OpeRec_Man = " + PreparaStr(decPmi) + _
                 " WHERE OpeRec_Cve = " + PreparaStr(strClaveRec)
                 dapIns.UpdateCommand = New SqlCommand(strIns, cnnBDOpe)
                 strDatos = strIns
@@ -575,12 +577,13 @@ Partial Public Class frmPdp_AltaReceta
             End If
         Catch e As Exception
             MessageBox.Show(e.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolCabeceraGrabada = False
         Finally
             dapIns.Dispose()
         End Try
 
-        ' Runs even if the header save raised an error, because the Catch above does not exit.
-        Grabar_Cdx()
+        ' Runs only if the header save did not raise an error.
+        If bolCabeceraGrabada Then Grabar_Cdx()
 
         Inicializar_camposTxt()
         ActivarInactivar_campos(False)
