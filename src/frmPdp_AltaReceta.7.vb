@@ -57,8 +57,8 @@ Partial Public Class frmPdp_AltaReceta
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            ' Errors are shown here and not rethrown, so callers go on with their next step.
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' Errors are passed on to the caller, so it does not go on with its next step.
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -565,11 +565,9 @@ Partial Public Class frmPdp_AltaReceta
                     If Val(strNumPlu) > 0 AndAlso Mid(strNumPlu, 2, 1) <> "0" AndAlso Mid(strNumPlu, 3, 1) <> "0" AndAlso Mid(strNcoPlu, 1, 1) <> "*" AndAlso Mid(strNcoPlu, 1, 1) <> "&" AndAlso strNomPlu.Trim <> "NULL" Then
                         strTip = "9"
 
-                        If Len(strNumPlu.Trim) = 5 AndAlso Mid(strNumPlu, 1, 1) <> "9" Then
+                        If Len(strNumPlu.Trim) = 5 AndAlso Mid(strNumPlu, 1, 1) <> "9" AndAlso Val(Mid(strNumPlu, 1, 1)) > 0 Then
                             strTip = Mid(modVecSup, CInt(Val(Mid(strNumPlu, 1, 1))), 1)
                         End If
-
-                        strTip = Mid(modVecSup, CInt(Val(Mid(strNumPlu, 1, 1))), 1)
 
                         Alta_OpePlu()
                     End If
