@@ -592,11 +592,11 @@ End Sub
 Private Sub Leer_PorIva()  ' Para leer las tablas de iva
     '
     Try
-        cnnBDOpePorIva.ConnectionString = modstrcnnBDOpe
-        cnnBDOpePorIva.Open()
+        cnnBDOpeIva.ConnectionString = modstrcnnBDOpe
+        cnnBDOpeIva.Open()
         strPorIva = "SELECT * FROM OpeIva WHERE OpeIva_Clave = " & PreparaStr(strTabIva)
-        cmdPorIva = New SqlCommand(strPorIva, cnnBDOpePorIva)
-        dapPorIva.SelectCommand = New SqlCommand(strPorIva, cnnBDOpePorIva)
+        cmdPorIva = New SqlCommand(strPorIva, cnnBDOpeIva)
+        dapPorIva.SelectCommand = New SqlCommand(strPorIva, cnnBDOpeIva)
         darPorIva = cmdPorIva.ExecuteReader
         If darPorIva.HasRows Then
             If darPorIva.Read Then
@@ -613,8 +613,8 @@ Private Sub Leer_PorIva()  ' Para leer las tablas de iva
         cmdPorIva.Dispose()
         dapPorIva.Dispose()
         darPorIva.Close()
-        cnnBDOpePorIva.Close()
-        cnnBDOpePorIva.Dispose()
+        cnnBDOpeIva.Close()
+        cnnBDOpeIva.Dispose()
     End Try
 End Sub
 '
@@ -633,7 +633,7 @@ Private Sub Leer_Prv()  ' Para leer Proveedores
                 Try
                     lblPrv.Text = darProveedores.GetString(2).Trim
                 Catch ex As Exception
-                    txtPrv.Text = ""
+                    lblPrv.Text = ""
                 End Try
                 Try
                     lblDom.Text = darProveedores.GetString(3).Trim
@@ -1118,6 +1118,7 @@ Private Sub Leer_decFr()
     Try
         ' Runs on cnnBDOpeFr, which Carga_Subtotal opens. The reader is closed in Finally so that
         ' the next call can reuse the connection.
+        decFr = 1
         strBas = "SELECT * FROM OpeBas WHERE OpeBas_Cve = " & PreparaStr(strClaveBas)
         cmdBas = New SqlCommand(strBas, cnnBDOpeFr)
         dapBas.SelectCommand = New SqlCommand(strBas, cnnBDOpeFr)
@@ -1447,8 +1448,16 @@ Private Sub ImprimirToolStripButton_Click(sender As System.Object, e As System.E
     modStaRei = "R"        ' indica que esta reimpresión
     modClavePol = ""
     modClavePol = lblPol.Text
-    modCto = CType(lblCto.Text, Decimal)
-    modPor = CType(lblPor.Text, Decimal)
+    Try
+        modCto = CType(lblCto.Text, Decimal)
+    Catch ex As Exception
+        modCto = 0
+    End Try
+    Try
+        modPor = CType(lblPor.Text, Decimal)
+    Catch ex As Exception
+        modPor = 0
+    End Try
     modRep = 8
     modDataView = davCdxIns
     Dim objForm As New frmPdp_ImpReportes
