@@ -215,6 +215,8 @@ Public Class frmPdp_ConsultarBasicos
             Else
                 Beep()
                 ErrorProv.SetError(txtIns, "No existe el insumo")
+                strClaveIns = ""
+                Procesa_grid()
                 txtIns.Focus()
             End If
         End If
@@ -416,7 +418,7 @@ Public Class frmPdp_ConsultarBasicos
     ''' expression syntax, not SQL.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aDes LIKE '*" & txtNombre.Text & "*')"
+        strFilNombre = "(aDes LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
         strFilIns = "(aFil = " & PreparaStr("1") & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         ' A selection number is a 1-based position in the aSel flag string. For example, txtSel
@@ -532,7 +534,7 @@ Public Class frmPdp_ConsultarBasicos
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If darGpo IsNot Nothing Then darGpo.Close()
             cnnBDOpeGpo.Close()
             cnnBDOpeGpo.Dispose()
         End Try
@@ -681,6 +683,7 @@ Public Class frmPdp_ConsultarBasicos
                 Next
             End If
         Catch ex As Exception
+            decCtoBas = 0
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
@@ -789,7 +792,7 @@ Public Class frmPdp_ConsultarBasicos
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -823,7 +826,9 @@ Public Class frmPdp_ConsultarBasicos
             Finally
             End Try
         Next
-        grdIns.CurrentRowIndex = CInt(davCdx.Count.ToString) - 1
+        If davBas.Count > 0 Then
+            grdIns.CurrentRowIndex = davBas.Count - 1
+        End If
     End Sub
 
     ''' <summary>
