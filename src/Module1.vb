@@ -463,6 +463,22 @@ Module Module1
 
     End Sub
 
+    ''' <summary>
+    ''' Puts *, %, [ and ] between brackets, so a RowFilter LIKE matches them as typed: "a*b"
+    ''' gives "a[*]b". Apostrophes are left to the caller.
+    ''' </summary>
+    Public Function EscapaLike(ByVal strValor As String) As String
+        Dim sbSalida As New System.Text.StringBuilder
+        For Each chrCar As Char In strValor
+            If "*%[]".IndexOf(chrCar) >= 0 Then
+                sbSalida.Append("[").Append(chrCar).Append("]")
+            Else
+                sbSalida.Append(chrCar)
+            End If
+        Next
+        Return sbSalida.ToString
+    End Function
+
     Public mGrd As DataGrid
     Public mGrdView As DataGridView
     ''' <summary>

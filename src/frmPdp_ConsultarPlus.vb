@@ -327,19 +327,16 @@ Public Class frmPdp_ConsultarPlus
 
         lblReg.Text = davIns.Count.ToString
 
-        ' With no current row the totals are not recalculated, and the labels keep their earlier
-        ' counts.
-        If grdIns.CurrentRowIndex <> -1 Then
-            Calcular_totales()
-        End If
+        ' The totals are recalculated even with no current row, so an empty view shows zero.
+        Calcular_totales()
 
     End Sub
 
     Private Sub Ejecuta_Proceso()
 
         ' RowFilter LIKE uses * as its wildcard. Apostrophes are doubled so a name containing one
-        ' does not end the literal.
-        strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        ' does not end the literal, and *, %, [ and ] typed by the user are matched literally.
+        strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         ' Both bounds go in as quoted literals. A blank bound becomes NULL through PreparaStr.
         strFilPlu = "(aPlu >= " & PreparaStr(ctxtPluIni.Text) & " AND aPlu <= " & PreparaStr(ctxtPluFin.Text) & ")"
         ' Applied when rad1 (include modifiers) is off. It keeps only codes whose second and third
@@ -402,7 +399,7 @@ Public Class frmPdp_ConsultarPlus
     ''' </summary>
     Private Sub Ejecuta_Proceso2()
 
-        strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         strFilPlu = "(aPlu >= " & PreparaStr(ctxtPluIni.Text) & " AND aPlu <= " & PreparaStr(ctxtPluFin.Text) & ")"
         strFilMod = "(aMo1 <> " & PreparaStr(0) & " AND aMo2 <> " & PreparaStr(0) & ")"
         strFilPag = "(aSup <> " & PreparaStr(9) & ")"
@@ -463,11 +460,11 @@ Public Class frmPdp_ConsultarPlus
                 cnnBDPdv.Open()
 
                 ' Codes starting with 9, 88 or 89, and rows whose PdvPlu_Mod is not '0', never
-                ' reach the grid from this source. aMo1 and aMo2 are the literal '0', so the
-                ' modifier filter removes every row read here.
+                ' reach the grid from this source. aMo1 and aMo2 are the second and third
+                ' characters of the code, as in the other source.
                 strIns = "SELECT TOP (100) PERCENT PdvPlu_Cve AS aPlu, PdvPlu_NomL AS aNom, PdvPlu_NomC AS aNoc, " & _
                 "PdvPlu_Pre1 AS aPr1, PdvPlu_Pre2 AS apr2, PdvPlu_Pre3 AS apr3, LEN(PdvPlu_Cve) AS aLen, " & _
-                "PdvPlu_Mod AS aMod, '0' AS aMo1, '0' AS aMo2, " & _
+                "PdvPlu_Mod AS aMod, SUBSTRING(PdvPlu_Cve, 2, 1) AS aMo1, SUBSTRING(PdvPlu_Cve, 3, 1) AS aMo2, " & _
                 "SUBSTRING(PdvPlu_Cve, 1, 1) AS aSup, " & _
                 "SUBSTRING(PdvPlu_Cve, 1, 2) AS aCat, " & _
                 "SUBSTRING(PdvPlu_Cve, 1, 3) AS aSub, " & _

@@ -78,6 +78,9 @@ Public Class ConsultarPlusTests
             Assert.Equal("0", frm.lblReg.Text)
             frm.txtNombre.Text = ""
             Assert.Equal(Plus(frm).Count, frm.grdIns.VisibleRowCount)
+            frm.rad2.Checked = True         ' no modifiers: this source has left them out already
+            Assert.Equal(New String() {"7", "73", "735", "73501", "73502", "73504"}, Plus(frm))
+            frm.rad1.Checked = True
             frm.radC1.Checked = True        ' levels only
             Assert.Equal(New String() {"7", "73", "735"}, Plus(frm))
             Assert.Equal("0", frm.lblPlu.Text)
