@@ -805,10 +805,10 @@ Partial Public Class frmPdp_ConsultarProgProd
     Private Sub Ejecuta_Filtro()
         ' In RowFilter, LIKE takes * as its wildcard, so the name is a contains match. Single
         ' quotes are doubled so a typed quote cannot break the expression.
-        strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         ' The folio is a prefix match. The appended "*" keeps the text non-blank, so PreparaStr
         ' never returns NULL here and this clause is always present; an empty box gives LIKE '*'.
-        strFilFac = "(aFac LIKE " & PreparaStr(txtFactura.Text & "*") & ")"
+        strFilFac = "(aFac LIKE " & PreparaStr(EscapaLike(txtFactura.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' Dates are compared against the pickers' short-date text, which follows the current
@@ -945,13 +945,13 @@ Partial Public Class frmPdp_ConsultarProgProd
             grdCdx.CurrentRowIndex = intI
         Next
         lblReg.Text = davCdxIns.Count.ToString
+        lblSub.Text = Format(decTotSub, "#,##0.00").ToString
+        ' Total is the subtotal plus the program's stored IVA, rounded to 2 decimals: 40.00 +
+        ' 6.40 = 46.40.
+        decTotTot = decTotSub + decTotIva
+        decTotTot = Math.Round(decTotTot, 2)
+        lblTot.Text = Format(decTotTot, "#,##0.00").ToString
         If davCdxIns.Count > 0 Then
-            lblSub.Text = Format(decTotSub, "#,##0.00").ToString
-            ' Total is the subtotal plus the program's stored IVA, rounded to 2 decimals: 40.00 +
-            ' 6.40 = 46.40.
-            decTotTot = decTotSub + decTotIva
-            decTotTot = Math.Round(decTotTot, 2)
-            lblTot.Text = Format(decTotTot, "#,##0.00").ToString
             grdCdx.CurrentRowIndex = intReg - 1
         End If
         'ANALIZA EL IMPORTE PARA CONSTRUIR EL TEXTO

@@ -100,6 +100,9 @@ Public Class ConsultarProgProdTests
             ' A filter that matches nothing, cleared: the list shows its rows again and a click on the second shows it.
             frm.txtNombre.Text = "zzz"
             Assert.Equal(0, frm.grdDoc.VisibleRowCount)
+            ' A * inside the name is looked for as typed.
+            frm.txtNombre.Text = "comedor*sur"
+            Assert.Equal(0, frm.grdDoc.VisibleRowCount)
             frm.txtNombre.Text = ""
             Elige(frm, "2026000102")
             Assert.Equal("000102", frm.txtFac.Text)
