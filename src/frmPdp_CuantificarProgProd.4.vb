@@ -105,7 +105,7 @@ Partial Public Class frmPdp_CuantificarProgProd
     Private Sub Verificar_Cuantificar()
 
         If Mid(modVecFac, 111, 1) = "1" Then 'Verifica si maneja almacenes
-            If davCdxIns.Count > 0 Then
+            If davCdxIns.Count > 0 AndAlso modStaRep <> 1 Then
                 CuantificarToolStripButton.Enabled = True
             Else
                 CuantificarToolStripButton.Enabled = False
