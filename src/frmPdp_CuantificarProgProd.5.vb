@@ -30,7 +30,7 @@ Partial Public Class frmPdp_CuantificarProgProd
         Finally
             cmdDoc.Dispose()
             dapDoc.Dispose()
-            darDoc.Close()
+            If darDoc IsNot Nothing Then darDoc.Close()
             cnnBDOpeDoc.Close()
             cnnBDOpeDoc.Dispose()
         End Try
@@ -70,12 +70,13 @@ Partial Public Class frmPdp_CuantificarProgProd
     End Sub
 
     Private Sub Leer_PorIva()
+        Dim cnnPorIva As New SqlClient.SqlConnection()
         Try
-            cnnBDOpePorIva.ConnectionString = modstrcnnBDOpe
-            cnnBDOpePorIva.Open()
+            cnnPorIva.ConnectionString = modstrcnnBDOpe
+            cnnPorIva.Open()
             strPorIva = "SELECT * FROM OpeIva WHERE OpeIva_Clave = " & PreparaStr(strTabIva)
-            cmdPorIva = New SqlClient.SqlCommand(strPorIva, cnnBDOpePorIva)
-            dapPorIva.SelectCommand = New SqlClient.SqlCommand(strPorIva, cnnBDOpePorIva)
+            cmdPorIva = New SqlClient.SqlCommand(strPorIva, cnnPorIva)
+            dapPorIva.SelectCommand = New SqlClient.SqlCommand(strPorIva, cnnPorIva)
             darPorIva = cmdPorIva.ExecuteReader()
             If darPorIva.HasRows = True Then
                 If darPorIva.Read = True Then
@@ -92,8 +93,8 @@ Partial Public Class frmPdp_CuantificarProgProd
             cmdPorIva.Dispose()
             dapPorIva.Dispose()
             darPorIva.Close()
-            cnnBDOpePorIva.Close()
-            cnnBDOpePorIva.Dispose()
+            cnnPorIva.Close()
+            cnnPorIva.Dispose()
         End Try
     End Sub
     Private Sub Leer_Prv()
@@ -111,7 +112,7 @@ Partial Public Class frmPdp_CuantificarProgProd
                     Try
                         lblPrv.Text = darProveedores.GetString(2).Trim
                     Catch ex As Exception
-                        txtPrv.Text = ""
+                        lblPrv.Text = ""
                     End Try
                     Try
                         strCiu = darProveedores.GetString(5).Trim
@@ -407,6 +408,7 @@ Partial Public Class frmPdp_CuantificarProgProd
                 bolExisteIns = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         Finally
             cmdInsC.Dispose()
             dapInsC.Dispose()
