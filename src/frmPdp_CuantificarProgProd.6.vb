@@ -3,6 +3,8 @@ Namespace NormeZa
 Partial Public Class frmPdp_CuantificarProgProd
     Inherits System.Windows.Forms.Form
 
+    Private bolRegCardex As Boolean
+
     Private Sub Ejecuta_Filtro()
         ' Quotes are doubled for the RowFilter expression. This clause is used only when a name is
         ' typed.
@@ -101,7 +103,7 @@ Partial Public Class frmPdp_CuantificarProgProd
                 Try
                     ' Rows are overwritten in place, so calling this again without reloading
                     ' divides the prices a second time.
-                    dr1 = dasCdxIns.Tables("tblCdxIns").Rows(intI)
+                    dr1 = davCdxIns.Item(intI).Row
                     strClaveIns = dr1("aIns")
                     DecTipCam = dr1("aTca")
                     ' A rate below 1, including zero, is treated as 1. This avoids dividing by
@@ -144,9 +146,12 @@ Partial Public Class frmPdp_CuantificarProgProd
 
             grdCdx.CurrentRowIndex = intReg - 1
 
+        Else
+            decTotTot = 0
+            lblSub.Text = Format(decTotSub, "#,##0.00").ToString
+            lblTot.Text = Format(decTotTot, "#,##0.00").ToString
         End If
-        ' With no rows, the labels are not refreshed and decTotTot keeps its previous value, which
-        ' is then converted to text.
+        ' With no rows, the labels show zero and a total of zero is converted to text.
         claImpTxt.Clase_DblImporte = decTotTot
         claImpTxt.Clase_StrImporte = ""
         claImpTxt.Clase_ConvierteImporteAtexto()
@@ -288,15 +293,24 @@ Partial Public Class frmPdp_CuantificarProgProd
                                         "Confirmar!" & strMsg, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
 
             If Respuesta = MsgBoxResult.Yes Then
+                Dim bolFalloReg As Boolean = False
                 For intAlm = 0 To davAlm.Count - 1
                     cmbAlm.SelectedIndex = intAlm + 1
                     Cuantifica_Pdp()
                     ' Warehouses with no quantified materials are skipped, so Registrar_EnCardex
                     ' does not stop the loop with its "Primero debe cuantificar" message.
-                    If davInsC.Count > 0 Then Registrar_EnCardex()
+                    If davInsC.Count > 0 Then
+                        Registrar_EnCardex()
+                        If Not bolRegCardex Then
+                            bolFalloReg = True
+                            Exit For
+                        End If
+                    End If
                 Next
-                Beep()
-                MessageBox.Show("Orden de Producción  " & txtFac.Text & "  del  " & dtpFec.Text.ToString & " Registrada" & Chr(13), "Orden registrada...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If Not bolFalloReg Then
+                    Beep()
+                    MessageBox.Show("Orden de Producción  " & txtFac.Text & "  del  " & dtpFec.Text.ToString & " Registrada" & Chr(13), "Orden registrada...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
             End If
         Else
             Cuantifica_Pdp()
@@ -366,6 +380,9 @@ Partial Public Class frmPdp_CuantificarProgProd
                     modDataView = davInsCua
                     Dim frmX As New frmPdp_ImpReportes
                     frmX.ShowDialog()
+                    strTipo = "R"
+                    strActividad = "Reporte: Insumos cuantificados del Prog de Prod " & txtFac.Text & ", " & dtpFec.Text & ", " & txtPrv.Text & ", " & lblPrv.Text.Trim
+                    Registra_seguridad()
                 Else
                     If chkAju.Checked = False Then
                         modRep = 13
@@ -483,6 +500,7 @@ Partial Public Class frmPdp_CuantificarProgProd
     End Sub
 
     Private Sub Registrar_EnCardex()
+        bolRegCardex = False
 
         If davInsC.Count = 0 Then
             Beep()
@@ -584,6 +602,7 @@ Partial Public Class frmPdp_CuantificarProgProd
 
             Grabar_Traspaso()
             Actualiza_Pdp()
+            bolRegCardex = True
 
             Cursor.Current = Cursors.Default
 
