@@ -601,6 +601,7 @@ Partial Public Class frmPdp_CuantificarProgProd
             Cursor.Current = Cursors.WaitCursor
 
             Grabar_Traspaso()
+            If Not bolFolioOk Then Exit Sub
             Actualiza_Pdp()
             bolRegCardex = True
 
@@ -621,6 +622,7 @@ Partial Public Class frmPdp_CuantificarProgProd
                 Cursor.Current = Cursors.WaitCursor
 
                 Grabar_Traspaso()
+                If Not bolFolioOk Then Exit Sub
                 Actualiza_Pdp()
 
                 Cursor.Current = Cursors.Default

@@ -8,6 +8,7 @@ Partial Public Class frmPdp_CuantificarProgProd
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
+    Private bolFolioOk As Boolean
 
 #End Region
 
@@ -67,6 +68,7 @@ Partial Public Class frmPdp_CuantificarProgProd
         decPiv = 0                                                                  'Grabación del documento
         strIncFolio = "EXEC dbo.sp_FolioTpp "                                       'Generación del folio
         Genera_folioPdp()
+        If Not bolFolioOk Then Exit Sub
         ' Pads the folio to 8 digits, e.g. 42 gives "00000042". A folio of more than 8 digits
         ' makes StrDup get a negative count and throw.
         strFolio = StrDup(8 - Len(intFolio.ToString), "0") & intFolio.ToString      'Tipo de movimiento, Salida
@@ -134,13 +136,15 @@ Partial Public Class frmPdp_CuantificarProgProd
     End Sub
 
     Private Sub Genera_folioPdp()
+        bolFolioOk = False
         Try
             cnnBDCntFolio.ConnectionString = modstrcnnBDOpe
             cnnBDCntFolio.Open()
             cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDCntFolio)
             ' If the call fails, the message is shown and intFolio keeps its previous value.
-            ' Grabar_Traspaso then goes on with that folio.
+            ' Grabar_Traspaso then stops without saving.
             intFolio = cmdFolio.ExecuteScalar
+            bolFolioOk = True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
