@@ -28,6 +28,7 @@ Partial Public Class frmPdp_CuantificarProgProd
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
+                Exit Sub
             End Try
 
             ' strTipo and strActividad must be set before Registra_seguridad so the entry is
