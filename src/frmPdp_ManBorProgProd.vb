@@ -269,9 +269,9 @@ Public Class frmPdp_ManBorProgProd
     ''' <summary>
     ''' Deletion runs as separate statements with no transaction: header, then security log, then
     ''' lines, then the linked inventory documents. Each statement goes through Actualiza_datos on
-    ''' its own connection. Actualiza_datos reports its own SQL errors and does not rethrow them, so
-    ''' a failed step does not stop the later ones. The Catch here only sees errors raised outside
-    ''' it.
+    ''' its own connection. Actualiza_datos reports its own SQL errors, does not rethrow them and
+    ''' sets bolError. A failed header deletion stops the later steps; a failure in a later step
+    ''' does not. The Catch here only sees errors raised outside it.
     ''' </summary>
     Private Sub Proceso_borrar()
         intMensaje = 1
@@ -283,6 +283,7 @@ Public Class frmPdp_ManBorProgProd
                 ' lines using this same strClave, so nothing between here and that call may change
                 ' it.
                 strClave = davDoc.Item(grdDoc.CurrentRowIndex).Item("aCve").ToString.Trim
+                Exhibe_Factura()
                 strDoc = "DELETE OpePdp " & _
                          "WHERE OpePdp_Cve = " & PreparaStr(strClave)
                 dapDoc.DeleteCommand = New SqlClient.SqlCommand(strDoc, cnnBDOpe)
@@ -290,17 +291,20 @@ Public Class frmPdp_ManBorProgProd
                 ' before each call.
                 strDatos = strDoc
                 Actualiza_datos()
+                If bolError Then
+                    Exit Sub
+                End If
                 dapDoc.Dispose()
                 strTipo = "B"
                 ' The log text comes from the header labels. These show the schedule loaded by the
-                ' last Exhibe_Factura call, normally the selected row.
+                ' Exhibe_Factura call above, the selected row.
                 strActividad = "Baja: Programa de Producción , " & txtFac.Text & ", " & dtpFec.Text & ", " & txtPrv.Text & "  " & lblPrv.Text.Trim
                 Registra_seguridad()
                 Beep()
                 Borrar_Cdx()
                 ' Character 108 of modVecFac must be "1" for the inventory documents to be removed
-                ' as well. They are found through strFolio, which Leer_Factura set when the row
-                ' was displayed. An empty folio becomes NULL in PreparaStr, and under default
+                ' as well. They are found through strFolio, which Leer_Factura set above for the
+                ' selected row. An empty folio becomes NULL in PreparaStr, and under default
                 ' ANSI_NULLS "= NULL" matches no row.
                 If Mid(modVecFac, 108, 1) = "1" Then
                     Borrar_Inventario()
@@ -418,7 +422,7 @@ Public Class frmPdp_ManBorProgProd
         Carga_Subtotal() ' Carga el subtotal y total
         Procesa_grid() ' Aplica el filtro del grid
         Exhibe_Factura() ' Exhibe registros de factura en grid inferior
-        If davDoc.Count <= 0 Then
+        If datDoc.Rows.Count <= 0 Then
             BorrarToolStripButton.Enabled = False
         End If
     End Sub
@@ -564,6 +568,7 @@ Public Class frmPdp_ManBorProgProd
         ' Parámetros : strDatos. Las sentencia sql para ejecutar la actualización.
         ' Devuelve   : Nada
         ' ************************************************************************************************************
+        bolError = False
         Try
             ' The Finally block disposes the shared connection, which clears its connection
             ' string, so the string is set again before every Open.
@@ -572,6 +577,7 @@ Public Class frmPdp_ManBorProgProd
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
         Catch excepcion As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -754,7 +760,7 @@ Public Class frmPdp_ManBorProgProd
                     Try
                         lblPrv.Text = darProveedores.GetString(2).Trim
                     Catch excepcion As Exception
-                        txtPrv.Text = ""
+                        lblPrv.Text = ""
                     End Try
                     Try
                         lblDom.Text = darProveedores.GetString(3).Trim
@@ -1064,8 +1070,8 @@ Public Class frmPdp_ManBorProgProd
     ''' every folio. Quotes in the name are doubled so the expression stays valid.
     ''' </summary>
     Private Sub Ejecuta_Filtro()
-        strFilNombre = "(aNom LIKE " & "'*" & Replace(txtNombre.Text, "'", "''") & "*'" & ")"
-        strFilFac = "(aFac LIKE " & PreparaStr(txtFactura.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & "'*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*'" & ")"
+        strFilFac = "(aFac LIKE " & PreparaStr(EscapaLike(txtFactura.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & _
@@ -1199,6 +1205,10 @@ Public Class frmPdp_ManBorProgProd
             decTotTot = Math.Round(decTotTot, 2)
             lblTot.Text = Format(decTotTot, "#,##0.00").ToString
             grdCdx.CurrentRowIndex = intReg - 1
+        Else
+            decTotTot = 0
+            lblSub.Text = ""
+            lblTot.Text = ""
         End If
         ' *********************************************************************************************
         ' Define importe en texto

@@ -105,6 +105,25 @@ Public Class ManBorProgProdTests
     End Sub
 
     <Fact>
+    Public Sub A_programme_reached_with_the_arrow_keys_is_deleted_with_its_own_documents_and_logged()
+        Siembra()
+        Ejecuta("DELETE FROM SegBitacora WHERE SegBitacora_Act LIKE 'Baja: Programa de Producción%'", modstrCnnBDSEG)
+        modVecFac = "1".PadLeft(108, "0"c).PadRight(250, "0"c)
+        Dim frm = Abre()
+        Try
+            Elige(frm, "2026000202")
+            frm.grdDoc.CurrentRowIndex = Fila(CType(frm.grdDoc.DataSource, DataView), "2026000201")
+            Responde(Sub() frm.BorrarToolStripButton.PerformClick(), Boton("Yes"))
+        Finally
+            frm.Dispose()
+        End Try
+        Assert.Equal(0, Cuenta("SELECT COUNT(*) FROM OpeDoc WHERE OpeDoc_Fac = '00000077'"))
+        Assert.Equal(2, Cuenta("SELECT COUNT(*) FROM OpeDoc WHERE OpeDoc_Fac = '00000078'"))
+        Assert.Equal(1, Cuenta("SELECT COUNT(*) FROM OpePdp WHERE OpePdp_Cve = '2026000202'"))
+        Assert.Equal(1, Consulta("SELECT * FROM SegBitacora WHERE SegBitacora_Act LIKE 'Baja: Programa de Producción , 000201%'", modstrCnnBDSEG).Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub Reprinting_prints_the_programme_layout_with_its_lines()
         Siembra()
         Dim strArchivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "NormeZa-print.txt")
