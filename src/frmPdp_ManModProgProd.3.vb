@@ -389,7 +389,7 @@ Partial Public Class frmPdp_ManModProgProd
     Private Sub txtRec_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRec.TextChanged
 
         If Len(txtRec.Text) = txtRec.MaxLength Then
-            ErrorProv.SetError(txtFac, "")
+            ErrorProv.SetError(txtRec, "")
 
             strClaveRec = txtTipRec.Text & txtRec.Text
 
