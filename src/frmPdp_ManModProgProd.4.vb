@@ -172,7 +172,7 @@ Partial Public Class frmPdp_ManModProgProd
                 ' Convierte_a_Pesos takes them back.
                 If radD.Checked Then
                     For Each drw As DataRow In datCdx.Rows
-                        drw("aUni") = drw("aUni") / decTca : drw("aExt") = drw("aExt") / decTca
+                        drw("aUni") = drw("aUni") / decTca : drw("aExt") = drw("aExt") / decTca : drw("aIva") = drw("aIva") / decTca
                     Next
                 End If
                 grdCdx.DataSource = davCdx
@@ -420,6 +420,7 @@ Partial Public Class frmPdp_ManModProgProd
                 dapCompras.UpdateCommand = New SqlCommand(strCompras, cnnBDOpe)
                 strDatos = strCompras
                 Actualiza_datos()
+                If Not bolActualizaOk Then Exit Sub
                 strTipo = "M"
                 strActividad = "Modificación: Prog Producción " & txtFac.Text.Trim & " " & dtpFec.Value.ToShortDateString
                 Registra_seguridad()
@@ -444,6 +445,7 @@ Partial Public Class frmPdp_ManModProgProd
                 dapCompras.InsertCommand = New SqlCommand(strCompras, cnnBDOpe)
                 strDatos = strCompras
                 Actualiza_datos()
+                If Not bolActualizaOk Then Exit Sub
                 strTipo = "A"
                 strActividad = "Alta: Prog Producción, " & txtFac.Text.Trim & ", " & dtpFec.Value.ToShortDateString
                 Registra_seguridad()
@@ -479,10 +481,11 @@ Partial Public Class frmPdp_ManModProgProd
         If davCdx.Count > 0 Then
             For intI = 0 To davCdx.Count - 1
                 Try
-                    dr1 = dasCdx.Tables("tblCdx").Rows(intI)
+                    dr1 = davCdx(intI).Row
                     Try
                         strClaveRec = CStr(dr1.Item("aIns"))
                         dr1.Item("aUni") = dr1.Item("aUni") * decTca
+                        dr1.Item("aIva") = dr1.Item("aIva") * decTca
                     Catch ex As Exception
 
                     End Try
@@ -560,13 +563,17 @@ Partial Public Class frmPdp_ManModProgProd
         End Try
     End Sub
 
+    Private bolActualizaOk As Boolean
+
     Private Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
 
             cnnBDOpe.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally

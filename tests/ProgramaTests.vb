@@ -470,6 +470,29 @@ Public Class ProgramaTests
             frm.Dispose()
         End Try
         Assert.Equal({12.5D, 8D, 8D}, Lineas("2026009301").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMpp_Uni"))).ToArray)
+        ' The VAT of the kept lines is stored as it was, and the new line's, 16 % of 2.00 dollars, in pesos.
+        Assert.Equal({6D, 6.4D, 6.4D}, Lineas("2026009301").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("OpeMpp_Iva"))).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub Deleting_the_first_line_of_a_dollar_programme_stores_the_other_in_pesos()
+        Siembra()
+        Programa()
+        Ejecuta("UPDATE OpePdp SET OpePdp_Mon = '1', OpePdp_Tca = 20 WHERE OpePdp_Cve = '2026009301'")
+        modTca = 20
+        Dim frm = Cambio()
+        Try
+            Assert.Empty(Responde(Sub() Escribe(frm.txtFac, "9301")))
+            frm.grdCdx.CurrentRowIndex = 0
+            Evento(frm.grdCdx)
+            frm.btnBorrar.PerformClick()
+            Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
+        Finally
+            frm.Dispose()
+        End Try
+        Dim lin = Lineas("2026009301")
+        Assert.Equal("593002", lin.Rows(0)("OpeMpp_Ins"))
+        Assert.Equal({8D, 6.4D}, {CDec(lin.Rows(0)("OpeMpp_Uni")), CDec(lin.Rows(0)("OpeMpp_Iva"))})
     End Sub
 
     <Fact>
