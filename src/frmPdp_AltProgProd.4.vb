@@ -428,11 +428,11 @@ Partial Public Class frmPdp_AltProgProd
             Leer_Iva()
             If bolExisteIva = False Then
                 Beep()
-                ErrorProv.SetError(txtIva, "No existe la tabla de iva")
-                txtIva.Focus()
+                ErrorProv.SetError(txtTabIva, "No existe la tabla de iva")
+                txtTabIva.Focus()
                 Return False
             Else
-                ErrorProv.SetError(txtIva, "")
+                ErrorProv.SetError(txtTabIva, "")
             End If
         Else
             decPiv = 0

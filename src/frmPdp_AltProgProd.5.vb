@@ -357,7 +357,7 @@ Partial Public Class frmPdp_AltProgProd
             Exhibe_Dolares()
         End If
         ErrorProv.SetError(txtFac, "")
-        ErrorProv.SetError(txtIva, "")
+        ErrorProv.SetError(txtTabIva, "")
         ErrorProv.SetError(txtTca, "")
         bolNuevoCdx = True
     End Sub

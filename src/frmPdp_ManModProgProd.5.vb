@@ -20,15 +20,15 @@ Partial Public Class frmPdp_ManModProgProd
         End If
         'Verificando Iva
         If chkIva.Checked = False Then
-            ' Leer_Iva looks up the key typed in txtTabIva, but the error is shown on txtIva.
+            ' Leer_Iva looks up the key typed in txtTabIva, and the error is shown on txtTabIva.
             Leer_Iva()
             If bolExisteIva = False Then
                 Beep()
-                ErrorProv.SetError(txtIva, "No existe la tabla de iva")
-                txtIva.Focus()
+                ErrorProv.SetError(txtTabIva, "No existe la tabla de iva")
+                txtTabIva.Focus()
                 Return False
             Else
-                ErrorProv.SetError(txtIva, "")
+                ErrorProv.SetError(txtTabIva, "")
             End If
         Else
             ' With chkIva checked no table is read and the rate is zero, so totals carry no tax.
@@ -121,6 +121,7 @@ Partial Public Class frmPdp_ManModProgProd
                     Try
                         lblRec.Text = darRec.GetString(1).Trim
                     Catch exc As Exception
+                        lblRec.Text = ""
                     End Try
                     Try
                         lblUni.Text = darRec.GetString(2).Trim
@@ -324,9 +325,10 @@ Partial Public Class frmPdp_ManModProgProd
                         decPiv = darIva.GetDecimal(1)
                         lblIva.Text = Format(decPiv, "###0.0000")
                     Catch exc As Exception
+                        decPiv = 0
+                        lblIva.Text = Format(decPiv, "###0.0000")
                     End Try
-                    ' A row whose rate cannot be read still counts as found; decPiv then keeps its
-                    ' earlier value.
+                    ' A row whose rate cannot be read still counts as found; decPiv is then 0.
                     bolExisteIva = True
                 End If
             End If
@@ -335,7 +337,7 @@ Partial Public Class frmPdp_ManModProgProd
         Finally
             cmdIva.Dispose()
             dapIva.Dispose()
-            darIva.Close()
+            If darIva IsNot Nothing Then darIva.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -528,7 +530,7 @@ Partial Public Class frmPdp_ManModProgProd
             Exhibe_Dolares()
         End If
         ErrorProv.SetError(txtFac, "")
-        ErrorProv.SetError(txtIva, "")
+        ErrorProv.SetError(txtTabIva, "")
         ErrorProv.SetError(txtTca, "")
         bolNuevoCdx = True
     End Sub
@@ -633,7 +635,7 @@ Partial Public Class frmPdp_ManModProgProd
                         ' "0001" and incremented; the new number is not written back here.
                         intFolio = darOpe.GetInt32(13)
                     Catch exc As Exception
-                        strFolio = "0"
+                        intFolio = 0
                     End Try
                     intFolio = intFolio + 1
                     strFolio = intFolio.ToString

@@ -349,10 +349,10 @@ Public Class ProgramaTests
             Receta(frm, "93001", "3")
             frm.txtTabIva.Text = "9"
             Assert.Empty(Responde(Sub() frm.GuardarToolStripButton.PerformClick()))
-            Assert.Equal("No existe la tabla de iva", frm.ErrorProv.GetError(frm.txtIva))
-            frm.ErrorProv.SetError(frm.txtIva, "")
+            Assert.Equal("No existe la tabla de iva", frm.ErrorProv.GetError(frm.txtTabIva))
+            frm.ErrorProv.SetError(frm.txtTabIva, "")
             Assert.Empty(Responde(Sub() frm.ImprimirToolStripButton.PerformClick()))
-            Assert.Equal("No existe la tabla de iva", frm.ErrorProv.GetError(frm.txtIva))
+            Assert.Equal("No existe la tabla de iva", frm.ErrorProv.GetError(frm.txtTabIva))
             Assert.Equal("1", frm.lblReg.Text)
         Finally
             frm.Dispose()
