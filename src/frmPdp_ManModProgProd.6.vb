@@ -482,7 +482,7 @@ Partial Public Class frmPdp_ManModProgProd
         Finally
             cmdConc.Dispose()
             dapConc.Dispose()
-            darConc.Close()
+            If darConc IsNot Nothing Then darConc.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
