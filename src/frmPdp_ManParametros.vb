@@ -368,7 +368,7 @@ Public Class frmPdp_ManParametros
         Finally
             cmdOpe.Dispose()
             dapOpe.Dispose()
-            darOpe.Close()
+            If darOpe IsNot Nothing Then darOpe.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -469,8 +469,8 @@ Public Class frmPdp_ManParametros
     End Sub
 
     ''' <summary>
-    ''' The SQL text comes from strDatos, which must be set before calling. Failures are shown here
-    ''' and not rethrown, so callers carry on as if the update ran.
+    ''' The SQL text comes from strDatos, which must be set before calling. Failures are passed on
+    ''' to the Save button, which shows them.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray prmDatos() As SqlClient.SqlParameter)
         Try
@@ -479,8 +479,6 @@ Public Class frmPdp_ManParametros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.Parameters.AddRange(prmDatos)
             cmdDatos.ExecuteNonQuery()
-        Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & CStr(Err.Number) & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDOpe.Close()
@@ -498,6 +496,9 @@ Public Class frmPdp_ManParametros
         ' not be parsed.
         Module1.modTca = CDec(txtTca.Text)
         Module1.modComent = txtTipRec.Text & txtRec.Text
+        If Len(Module1.modVecFac) < 112 Then
+            Module1.modVecFac = Module1.modVecFac & StrDup(112 - Len(Module1.modVecFac), "0")
+        End If
         Mid(Module1.modVecFac, 2, 1) = txtTabIva.Text
         If radP.Checked Then
             Mid(Module1.modVecFac, 4, 1) = "0"
@@ -585,8 +586,6 @@ Public Class frmPdp_ManParametros
             ' Redisplays from Module1, which re-runs the warehouse, tax and recipe lookups.
             Exhibe_parametros()
             Beep()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapOpe.Dispose()
         End Try
@@ -890,8 +889,10 @@ Public Class frmPdp_ManParametros
             Module1.strActividad = Mid(Module1.strActividad, 1, 200).Trim()
             Module1.Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End Try
-        ' Errors while saving or logging are swallowed, and the form closes either way.
+        ' Errors while saving or logging are shown and keep the form open.
         Close()
     End Sub
 
