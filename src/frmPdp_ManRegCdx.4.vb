@@ -464,7 +464,7 @@ Partial Public Class frmPdp_ManRegCdx
         Finally
             cmdAlm.Dispose()
             dapAlm.Dispose()
-            darAlm.Close()
+            If Not darAlm Is Nothing Then darAlm.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -509,6 +509,10 @@ Partial Public Class frmPdp_ManRegCdx
             ' re-running without this would double them. With no rows to process nothing is
             ' deleted and the stored quantities stay.
             Borrar_CuantPdp()
+            If Not bolActualizaOk Then
+                PBar1.Visible = False
+                Exit Sub
+            End If
 
             For intI = 0 To davCdxIns.Count - 1
                 PBar1.PerformStep()

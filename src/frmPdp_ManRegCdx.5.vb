@@ -114,12 +114,16 @@ Partial Public Class frmPdp_ManRegCdx
         End If
     End Sub
 
+    Private bolActualizaOk As Boolean
+
     Private Sub Actualiza_datos()
+        bolActualizaOk = False
         Try
             cnnBDOpe.ConnectionString = modstrcnnBDOpe
             cnnBDOpe.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDOpe)
             cmdDatos.ExecuteNonQuery()
+            bolActualizaOk = True
         Catch exc As Exception
             ' The message is built from Err rather than exc. The connection is closed in Finally
             ' whether or not the statement in strDatos ran.
