@@ -198,6 +198,7 @@ Partial Public Class frmPdp_ManRegCdx
             strIns = "SELECT * FROM OpeIns WHERE OpeIns_Cve = " + PreparaStr(strClaveIns)
             cmdIns = New SqlClient.SqlCommand(strIns, cnnBDOpePorIva)
             dapIns.SelectCommand = New SqlClient.SqlCommand(strIns, cnnBDOpePorIva)
+            decCto = 0.0
             darIns = cmdIns.ExecuteReader()
             If darIns.HasRows Then
                 If darIns.Read Then
@@ -233,12 +234,13 @@ Partial Public Class frmPdp_ManRegCdx
 
 
     Private Sub Leer_PorIva()
+        Dim cnnIva As New SqlClient.SqlConnection()
         Try
-            cnnBDOpePorIva.ConnectionString = modstrcnnBDOpe
-            cnnBDOpePorIva.Open()
+            cnnIva.ConnectionString = modstrcnnBDOpe
+            cnnIva.Open()
             strPorIva = "SELECT * FROM OpeIva WHERE OpeIva_Clave = " + PreparaStr(strTabIva)
-            cmdPorIva = New SqlClient.SqlCommand(strPorIva, cnnBDOpePorIva)
-            dapPorIva.SelectCommand = New SqlClient.SqlCommand(strPorIva, cnnBDOpePorIva)
+            cmdPorIva = New SqlClient.SqlCommand(strPorIva, cnnIva)
+            dapPorIva.SelectCommand = New SqlClient.SqlCommand(strPorIva, cnnIva)
             darPorIva = cmdPorIva.ExecuteReader()
             If darPorIva.HasRows Then
                 If darPorIva.Read Then
@@ -256,8 +258,8 @@ Partial Public Class frmPdp_ManRegCdx
             cmdPorIva.Dispose()
             dapPorIva.Dispose()
             darPorIva.Close()
-            cnnBDOpePorIva.Close()
-            cnnBDOpePorIva.Dispose()
+            cnnIva.Close()
+            cnnIva.Dispose()
         End Try
     End Sub
 
