@@ -7,6 +7,8 @@ Namespace NormeZa
 Partial Public Class frmPdp_ManRegCdx
     Inherits System.Windows.Forms.Form
 
+    Private bolGrabacionOk As Boolean
+
 #Region " Carga_Existencia "
 
     Private Sub Carga_Subtotal()
@@ -23,7 +25,7 @@ Partial Public Class frmPdp_ManRegCdx
                 Try
                     'cargamos valores de la fila
                     dr1 = dasDoc.Tables("tabDoc").Rows(intI)
-                    ' Any error on a single row is swallowed here, so that row keeps its previous
+                    ' Any error on a single row is reported here, so that row keeps its previous
                     ' aSub and aTot and the loop goes on.
                     Try
                         strClavePdp = dr1("aCve")
@@ -41,12 +43,13 @@ Partial Public Class frmPdp_ManRegCdx
                         End Try
                         'asignamos valores de los procedimientos almacenados a los objetos que son de la tabla
 
-                        dr1("aSub") = decSub
                         ' The total is the subtotal plus the row's tax, for example 100 + 16 =
                         ' 116.
                         dr1("aTot") = decSub + dr1("aIva")
+                        dr1("aSub") = decSub
 
                     Catch exc As Exception
+                        MessageBox.Show(exc.Message.ToString)
                     End Try
                 Catch exc As Exception
                     MessageBox.Show(exc.Message.ToString)
@@ -311,7 +314,11 @@ Partial Public Class frmPdp_ManRegCdx
 
                     'Cambiamos los costos (precio, iva, commision, etc.)
 
-                    DecTipCam = dr1("aTca")
+                    If IsDBNull(dr1("aTca")) Then
+                        DecTipCam = 1
+                    Else
+                        DecTipCam = dr1("aTca")
+                    End If
 
                     ' A rate below 1, including zero or a missing value, is treated as 1, so the
                     ' amounts are left unchanged and no division by zero occurs.
@@ -343,6 +350,7 @@ Partial Public Class frmPdp_ManRegCdx
 
         grdCdx.CurrentRowIndex = 0
         decTotSub = 0
+        decTotTot = 0
 
         ' Reads each row through the grid's current index, and the last iteration moves that index
         ' one past the final row.
@@ -519,7 +527,9 @@ Partial Public Class frmPdp_ManRegCdx
         strNomCliente = "Traspaso Pdp " & txtFac.Text & " " & dtpFec.Text & ", de " & _
                                 strAlo & " a " & strAld
         Registrar_Documento()
+        If Not bolGrabacionOk Then Exit Sub
         Grabar_Cdx()
+        If Not bolGrabacionOk Then Exit Sub
 
         'grabamos la salida
 
@@ -534,6 +544,7 @@ Partial Public Class frmPdp_ManRegCdx
             strTip = "G"    'venta
             strClave = "13" & strAlo & strAld & strFolio
             Registrar_Documento()
+            If Not bolGrabacionOk Then Exit Sub
             Grabar_Cdx()
 
         End If
@@ -545,6 +556,7 @@ Partial Public Class frmPdp_ManRegCdx
     Private Sub Registrar_Documento()
 
         bolExisteDoc = False
+        bolGrabacionOk = True
         strFecha1 = CStr(Format(dtpFecha.Value.Date, "yyyyMMdd"))               'Fecha de compra
         '--------------------------------
 
@@ -658,8 +670,10 @@ Partial Public Class frmPdp_ManRegCdx
                 Registra_seguridad()
 
             End If
+            bolGrabacionOk = bolActualizaOk
 
         Catch exc As Exception
+            bolGrabacionOk = False
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
@@ -671,6 +685,7 @@ Partial Public Class frmPdp_ManRegCdx
 
     Private Sub Grabar_Cdx()
         Dim cmdInsC As SqlCommand
+        bolGrabacionOk = True
 
         ' aquí insertamos actualizamos los renglones de la compra
         Try
@@ -706,6 +721,7 @@ Partial Public Class frmPdp_ManRegCdx
             End Select
 
         Catch exc As Exception
+            bolGrabacionOk = False
             MessageBox.Show(exc.Message.ToString)
         Finally
             dapInsC.Dispose()
