@@ -59,13 +59,13 @@ Partial Public Class frmPdp_ManRegCdx
          darIva = cmdIva.ExecuteReader
          If darIva.HasRows Then
             If darIva.Read() Then
-               ' If column 1 is null or not a decimal, the error is swallowed and decPiv keeps its
-               ' previous value, yet bolExisteIva still becomes True.
+               ' If column 1 is null or not a decimal, the error is swallowed, decPiv keeps its
+               ' previous value and bolExisteIva stays False.
                Try
                   decPiv = darIva.GetDecimal(1)
+                  bolExisteIva = True
                Catch ex As Exception
                End Try
-               bolExisteIva = True
             End If
          End If
 
@@ -75,7 +75,7 @@ Partial Public Class frmPdp_ManRegCdx
          cmdIva.Dispose()
          dapIva.Dispose()
 
-         darIva.Close()
+         If darIva IsNot Nothing Then darIva.Close()
 
          cnnBDOpe.Close()
          cnnBDOpe.Dispose()
