@@ -274,7 +274,7 @@ Partial Public Class frmPdp_MenuPrincipal
 
             End If
             modstrcnnBDOpe = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & modstrBDOpe & ";POOLING=FALSE"
-            modstrcnnBDCnt = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & modstrBDCnt & ";POOLING=FALSE"
+            modstrcnnBDCnt = "Data Source=" & strSvrCnt & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & modstrBDCnt & ";POOLING=FALSE"
         End If
         strMsg = PruebaConexion_BDOpe("", "", "")
         If strMsg <> "" Then
@@ -322,7 +322,7 @@ Partial Public Class frmPdp_MenuPrincipal
         strSft = strPF & strPath & strSft
 
         lblVer.Text = "Versión  " & FileVersionInfo.GetVersionInfo(strSft).FileVersion
-        mCnxPdv = modstrBDPdv & "  -  " & modSvrSql
+        mCnxPdv = modstrBDPdv & "  -  " & mSvrPdv
         mCnxOpe = modstrBDOpe & "  -  " & modSvrSql
         mCnxCxp = modstrBDCxp & "  -  " & strSvRCxp
         mCnxCnt = modstrBDCnt & "  -  " & strSvrCnt
