@@ -326,34 +326,34 @@ Partial Public Class frmPdp_MenuPrincipal
                     End Try
                     '' Regimen Fiscal 
                     Try
-                        mintRegFis = darPrm.GetInt32(116)
+                        mintRegFis = darOpe.GetInt32(116)
                     Catch ex As Exception
                         mintRegFis = 0
                     End Try
 
                     '' Forma de Pago 
                     Try
-                        mintForPag = darPrm.GetInt32(117)
+                        mintForPag = darOpe.GetInt32(117)
                     Catch ex As Exception
                         mintForPag = 0
                     End Try
 
                     '' Metodo de Pago 
                     Try
-                        mintMetPag = darPrm.GetInt32(118)
+                        mintMetPag = darOpe.GetInt32(118)
                     Catch ex As Exception
                         mintMetPag = 0
                     End Try
 
                     '' Numero de Sucursal
                     Try
-                        mNumSuc = darPrm.GetString(119)
+                        mNumSuc = darOpe.GetString(119)
                     Catch ex As Exception
                         mNumSuc = "000"
                     End Try
                     '' Uso del Cfdi
                     Try
-                        mintUsoCfdi = darPrm.GetInt32(146)
+                        mintUsoCfdi = darOpe.GetInt32(146)
                     Catch ex As Exception
                         mintUsoCfdi = 0
                     End Try
@@ -435,7 +435,11 @@ Partial Public Class frmPdp_MenuPrincipal
         ' has been used for the bounding box.
         ReDim Preserve pts(0 To 2)
         gr_result.DrawImage(Lmb, pts)
+        gr_result.Dispose()
+        Lmb.Dispose()
+        Dim oldImg As Image = PicLogo.Image
         PicLogo.Image = result
+        If oldImg IsNot Nothing AndAlso oldImg IsNot PicLogoF.Image Then oldImg.Dispose()
         ' After a full turn the timer stops and the count returns to 1, so the next start begins
         ' again from 1 degree.
         If intIr > 360 Then
