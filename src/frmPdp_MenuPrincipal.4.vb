@@ -70,7 +70,7 @@ Partial Public Class frmPdp_MenuPrincipal
             dapParametros.UpdateCommand = New SqlClient.SqlCommand(strParametros, cnnBDSEG)
             cmdParametros.ExecuteNonQuery()
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()
@@ -168,9 +168,9 @@ Partial Public Class frmPdp_MenuPrincipal
         Catch exc
             MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
