@@ -53,6 +53,7 @@ Public Class frmPdp_TablaRef
     Dim cmdDatos As New SqlCommand
     Private Respuesta
     Dim bolExiste As Boolean
+    Dim bolErrDatos As Boolean
     Dim intI As Integer
     Dim intK As Integer
     Dim intSum As Integer
@@ -345,17 +346,19 @@ Public Class frmPdp_TablaRef
     End Sub
 
     ''' <summary>
-    ''' Opens its own connection for one statement. Errors are shown, not raised, so callers still
-    ''' write the audit entry.
+    ''' Opens its own connection for one statement. Errors are shown, not raised, and are flagged
+    ''' in bolErrDatos.
     ''' </summary>
     Private Sub Actualiza_datos()
 
         Try
+            bolErrDatos = False
             cnnBDRef.ConnectionString = modstrcnnBDOpe
             cnnBDRef.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDRef)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -372,9 +375,11 @@ Public Class frmPdp_TablaRef
     Private Sub Actualiza_datos2()
 
         Try
+            bolErrDatos = False
             cmdDatos = New SqlCommand(strDatos, cnnBDRef)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolErrDatos = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -473,10 +478,11 @@ Public Class frmPdp_TablaRef
         Beep()
         Respuesta = MessageBox.Show("Desea borrar la clave " & Chr(13) & strCveRef & " " & strNomRef & vbCr & vbCr & "Confirmar...", "Borrar clave.", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
         If Respuesta = MsgBoxResult.Yes Then
-            strRef = "DELETE OpeRef WHERE OpeRef_Cve = " & PreparaStr(strCveRef)
+            strRef = "DELETE OpeRef WHERE OpeRef_Cve = '" & Replace(strCveRef, "'", "''") & "'"
             dapRef.UpdateCommand = New SqlCommand(strRef, cnnBDRef)
             strDatos = strRef
             Actualiza_datos()
+            If bolErrDatos Then Exit Sub
 
             strMsg = "CveRef " & strCveRef & "   Rec " & strCveRec & " " & strNomRef
             strTipo = "B"
@@ -485,6 +491,7 @@ Public Class frmPdp_TablaRef
             Beep()
             ' The row is removed from the view after the DELETE, without reloading the grid.
             davRef.Item(grdRef.CurrentRowIndex).Delete()
+            strCveRef = ""
         End If
         grdRef.DataSource = davRef
         lblReg.Text = davRef.Count.ToString
@@ -573,9 +580,9 @@ Public Class frmPdp_TablaRef
                         strDatos = strRef
                         Actualiza_datos2()
 
-                        ' This counts every INSERT attempted. Actualiza_datos2 only shows errors,
-                        ' so a rejected line is still counted.
-                        intAlt = intAlt + 1
+                        ' This counts every INSERT that succeeded. Actualiza_datos2 flags a
+                        ' rejected line in bolErrDatos, so it is not counted.
+                        If Not bolErrDatos Then intAlt = intAlt + 1
 
                     End If
                 End If
@@ -588,6 +595,7 @@ Public Class frmPdp_TablaRef
         Cursor.Current = Cursors.Default
 
         FileClose(2)
+        strCveRef = ""
         ' The audit entry is written only when at least one key was added.
         If intAlt > 0 Then
             strMsg = "Alta de claves: " & intAlt.ToString & " de " & intKont.ToString & " claves"
@@ -604,7 +612,7 @@ Public Class frmPdp_TablaRef
     Private Sub Leer_Plu()
         Try
             bolExiste = False
-            strRef = "SELECT * FROM OpeRef WHERE OpeRef_Cve = " & PreparaStr(strCveRef)
+            strRef = "SELECT * FROM OpeRef WHERE OpeRef_Cve = '" & Replace(strCveRef, "'", "''") & "'"
             cmdRef = New SqlCommand(strRef, cnnBDRef)
             dapRef.SelectCommand = New SqlCommand(strRef, cnnBDRef)
             darRef = cmdRef.ExecuteReader
@@ -618,7 +626,7 @@ Public Class frmPdp_TablaRef
         Finally
             cmdRef.Dispose()
             dapRef.Dispose()
-            darRef.Close()
+            If darRef IsNot Nothing Then darRef.Close()
         End Try
 
     End Sub
