@@ -95,7 +95,7 @@ Partial Public Class frmPdp_ConsultaCatalogo
 
     ''' <summary>Keeps the rows whose key or name contains the typed text.</summary>
     Private Sub Filtra()
-        Dim strTxt As String = Replace(txtNombre.Text, "'", "''")
+        Dim strTxt As String = Replace(EscapaLike(txtNombre.Text), "'", "''")
         If strTxt = "" Then
             davCat.RowFilter = ""
         Else

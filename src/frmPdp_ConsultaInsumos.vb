@@ -64,7 +64,7 @@ Public Class frmPdp_ConsultaInsumos
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        Dim strTxt As String = Replace(txtNombre.Text.Trim, "'", "''")
+        Dim strTxt As String = Replace(EscapaLike(txtNombre.Text.Trim), "'", "''")
         davIns.RowFilter = "(aDes LIKE '*" & strTxt & "*' OR aCve LIKE '" & strTxt & "*' OR aUpc LIKE '" & strTxt & "*')"
         grdIns.DataSource = Nothing : If davIns.Count > 0 Then grdIns.DataSource = davIns
         lblReg.Text = davIns.Count.ToString

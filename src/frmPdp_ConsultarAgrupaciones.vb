@@ -78,7 +78,7 @@ Public Class frmPdp_ConsultarAgrupaciones
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        davAgr.RowFilter = "aCve LIKE '*" & Replace(txtNombre.Text.Trim, "'", "''") & "*'"
+        davAgr.RowFilter = "aCve LIKE '*" & Replace(EscapaLike(txtNombre.Text.Trim), "'", "''") & "*'"
         grdAgr.DataSource = Nothing : If davAgr.Count > 0 Then grdAgr.DataSource = davAgr
         Call Exhibe_recetas()
     End Sub

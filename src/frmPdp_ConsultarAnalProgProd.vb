@@ -1187,8 +1187,8 @@ Private Sub Ejecuta_Filtro() ' Procesa filtro
     ' LIKE '*', which matches every row that has a folio. Because of that, the date clause is
     ' always joined with AND. For name "ABC" and folio "12" the result is (aNom LIKE '*ABC*') AND
     ' (aFac LIKE '12*') AND (aFec >= ... AND aFec <= ...).
-    strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
-    strFilFac = "(aFac LIKE " & PreparaStr(txtFactura.Text & "*") & ")"
+    strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
+    strFilFac = "(aFac LIKE " & PreparaStr(EscapaLike(txtFactura.Text) & "*") & ")"
     strFecha1 = (Format(dtpFechaIni.Value.Date, "yyyyMMdd"))
     strFecha2 = (Format(dtpFechaFin.Value.Date, "yyyyMMdd"))
     strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & _

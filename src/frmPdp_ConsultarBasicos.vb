@@ -418,7 +418,7 @@ Public Class frmPdp_ConsultarBasicos
     ''' expression syntax, not SQL.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aDes LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        strFilNombre = "(aDes LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         strFilIns = "(aFil = " & PreparaStr("1") & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         ' A selection number is a 1-based position in the aSel flag string. For example, txtSel
@@ -729,7 +729,7 @@ Public Class frmPdp_ConsultarBasicos
     ''' here, with no ingredient term.
     ''' </summary>
     Private Sub Ejecuta_Filtro()
-        strFilNombre = "(aDes LIKE '*" & txtNombre.Text & "*')"
+        strFilNombre = "(aDes LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         strFilSel = "(SUBSTRING(aSel," & Val(txtSel.Text) & ",1) = " & PreparaStr(CStr(1)) & ")"
         strFiltro = ""

@@ -94,10 +94,10 @@ Partial Public Class frmPdp_ConsultarDocs
     End Sub
 
     Private Sub Ejecuta_Filtro()
-        strFiltro = "(aFac LIKE '" & Replace(txtFactura.Text, "'", "''") & "*') AND " & _
+        strFiltro = "(aFac LIKE '" & Replace(EscapaLike(txtFactura.Text), "'", "''") & "*') AND " & _
                     "(aFec >= '" & dtpFechaIni.Value.ToShortDateString & "' AND aFec <= '" & dtpFechaFin.Value.ToShortDateString & "')"
         If txtNombre.Text <> "" Then
-            strFiltro = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*') AND " & strFiltro
+            strFiltro = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*') AND " & strFiltro
         End If
     End Sub
 

@@ -63,7 +63,7 @@ Public Class frmPdp_ConsultarPlusRec
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        davIns.RowFilter = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        davIns.RowFilter = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         grdIns.DataSource = Nothing : If davIns.Count > 0 Then grdIns.DataSource = davIns
         lblReg.Text = davIns.Count.ToString
     End Sub

@@ -574,7 +574,7 @@ L0:
 
         ' Every clause is built each time, but only those whose control has a value are joined
         ' with AND. The * wildcards make the name match a "contains" match.
-        strFilNombre = "(aDes LIKE '*" & txtNombre.Text & "*')"
+        strFilNombre = "(aDes LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         strFilIns = "(aFil = " & PreparaStr("1") & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         ' aSel is a string of flags, and the selection number picks a 1-based character. For
@@ -1461,7 +1461,7 @@ L0:
     ''' </summary>
     Private Sub Ejecuta_Filtro()
 
-        strFilNombre = "(aDes LIKE '*" & txtNombre.Text & "*')"
+        strFilNombre = "(aDes LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         strFilIns = "(aFil = " & PreparaStr("1") & ")"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         strFilSel = "(SUBSTRING(aSel," & Val(txtSel.Text) & ",1) = " & PreparaStr(1) & ")"

@@ -8,10 +8,10 @@ Partial Public Class frmPdp_CuantificarProgProd
     Private Sub Ejecuta_Filtro()
         ' Quotes are doubled for the RowFilter expression. This clause is used only when a name is
         ' typed.
-        strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         ' The "*" is appended before PreparaStr, so this is never NULL. An empty invoice gives
         ' LIKE '*', which matches any value.
-        strFilFac = "(aFac LIKE " & PreparaStr(txtFactura.Text & "*") & ")"
+        strFilFac = "(aFac LIKE " & PreparaStr(EscapaLike(txtFactura.Text) & "*") & ")"
 
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")

@@ -187,11 +187,11 @@ Partial Public Class frmPdp_ManRegCdx
     Private Sub Ejecuta_Filtro()
 
         '---------------------------------------------------filtro por la clave
-        strFilNombre = "(aNom LIKE '*" & Replace(txtNombre.Text, "'", "''") & "*')"
+        strFilNombre = "(aNom LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
 
         '---------------------------------------------------filtro por la factura
 
-        strFilFac = "(aFac LIKE " & PreparaStr(txtFactura.Text & "*") & ")"
+        strFilFac = "(aFac LIKE " & PreparaStr(EscapaLike(txtFactura.Text) & "*") & ")"
 
         '---------------------------------------------------filtro por la fecha
         strFecha1 = CStr(Format(dtpFechaIni.Value.Date, "yyyyMMdd"))

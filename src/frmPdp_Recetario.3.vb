@@ -330,7 +330,7 @@ Partial Public Class frmPdp_Recetario
     End Sub
 
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aDes LIKE '*" & txtNombre.Text & "*')"
+        strFilNombre = "(aDes LIKE '*" & Replace(EscapaLike(txtNombre.Text), "'", "''") & "*')"
         strFilIns = "(aFil = '1')"
         strFilGpo = "(aGpo = " & PreparaStr(txtGpo.Text) & ")"
         strFilSel = "(SUBSTRING(aSel," & Val(txtSel.Text) & ",1) = '1')"
