@@ -72,13 +72,13 @@ Partial Public Class frmPdp_AltaReceta
 
             dr3 = dasCdx2.Tables("tblCdx2").Rows(intJd)
 
-            Try : strInsX = dr3.Item("aIns") : Catch ex As Exception : End Try
-            Try : strDesX = dr3.Item("aDes") : Catch ex As Exception : End Try
-            Try : strVolX = dr3.Item("aVol") : Catch ex As Exception : End Try
-            Try : strUniX = dr3.Item("aUni") : Catch ex As Exception : End Try
-            Try : strPanX = dr3.Item("aPan") : Catch ex As Exception : End Try
-            Try : strPdeX = dr3.Item("aPde") : Catch ex As Exception : End Try
-            Try : strExtX = dr3.Item("aExt") : Catch ex As Exception : End Try
+            Try : strInsX = dr3.Item("aIns") : Catch ex As Exception : strInsX = "" : End Try
+            Try : strDesX = dr3.Item("aDes") : Catch ex As Exception : strDesX = "" : End Try
+            Try : strVolX = dr3.Item("aVol") : Catch ex As Exception : strVolX = "" : End Try
+            Try : strUniX = dr3.Item("aUni") : Catch ex As Exception : strUniX = "" : End Try
+            Try : strPanX = dr3.Item("aPan") : Catch ex As Exception : strPanX = "" : End Try
+            Try : strPdeX = dr3.Item("aPde") : Catch ex As Exception : strPdeX = "" : End Try
+            Try : strExtX = dr3.Item("aExt") : Catch ex As Exception : strExtX = "" : End Try
 
             ' Only keys starting with "4" are re-priced. Other lines keep the price they were
             ' loaded with.

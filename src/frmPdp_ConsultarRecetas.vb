@@ -1512,6 +1512,14 @@ L0:
             End If
         End If
 
+        ' vwRecRec brings aFil and aPoc empty: each line takes its recipe's mark and cost percentage
+        ' from the grid rows that Filtra_Receta and Calcular_CostoRecetas filled.
+        For Each drwLin As DataRow In datCdxRec.Rows
+            For Each drwRec As DataRow In dasRec.Tables("grdIns").Rows
+                If drwRec("aCve") = drwLin("aRec") Then drwLin("aFil") = drwRec("aFil") : drwLin("aPoc") = drwRec("aPoc")
+            Next
+        Next
+
         Try
             ' If vwRecRec lacks a column that the expression names, the exception is swallowed and
             ' the freshly loaded view stays unfiltered.

@@ -492,6 +492,7 @@ Public Class frmPdp_ManParametros
     ''' </summary>
     Private Sub Grabar_parametros()
         Module1.modAlmVta = txtAlmVta.Text
+        Module1.modForPdp = txtForPdp.Text
         ' txtTca_LostFocus has already normalised the text to a decimal, or to 1.0000 if it could
         ' not be parsed.
         Module1.modTca = CDec(txtTca.Text)
@@ -573,6 +574,7 @@ Public Class frmPdp_ManParametros
         Try
             strPrm = "UPDATE OpePrm SET OpePrm_Alv = @Alv" & _
                      " ,OpePrm_Tca = @Tca" & _
+                     " ,OpePrm_ForPdp = @ForPdp" & _
                      " ,OpePrm_VecFac = @VecFac" & _
                      " ,OpePrm_Coment2 = @Coment" & _
                      " WHERE OpePrm_Cve = @Cve"
@@ -580,6 +582,7 @@ Public Class frmPdp_ManParametros
             strDatos = strPrm
             Actualiza_datos(New SqlClient.SqlParameter("@Alv", ValorParametro(Module1.modAlmVta)), _
                             New SqlClient.SqlParameter("@Tca", ValorParametro(CStr(Module1.modTca))), _
+                            New SqlClient.SqlParameter("@ForPdp", ValorParametro(Module1.modForPdp)), _
                             New SqlClient.SqlParameter("@VecFac", ValorParametro(Module1.modVecFac)), _
                             New SqlClient.SqlParameter("@Coment", ValorParametro(Module1.modComent)), _
                             New SqlClient.SqlParameter("@Cve", ValorParametro(strClave)))

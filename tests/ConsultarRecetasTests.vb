@@ -177,6 +177,30 @@ Public Class ConsultarRecetasTests
     End Sub
 
     <Fact>
+    Public Sub The_analytic_report_prints_the_lines_of_the_recipes_the_filters_keep()
+        Siembra()
+        modStaRep = 1
+        modRepRec = 10
+        Mid(modVecFac, 29, 1) = "1"     ' preview instead of printing
+        Dim textos As New List(Of String), tablas As New List(Of DataTable)
+        Dim frm = Abre()
+        Try
+            frm.txtTip.Text = "1"
+            frm.txtIns.Text = "00002"
+            Responde(Sub() frm.ImprimirToolStripButton.PerformClick(), Visor(textos, tablas))
+            frm.NuevoToolStripButton1.PerformClick()
+            frm.cmbSigno.SelectedIndex = 1
+            frm.cmbPorCto.SelectedIndex = 35
+            Responde(Sub() frm.ImprimirToolStripButton.PerformClick(), Visor(textos, tablas))
+        Finally
+            frm.Dispose()
+        End Try
+        ' Tomato is only in the soup, through its sauce; the sweet bread alone costs above 35%.
+        Assert.Equal({"300001", "400002"}, tablas(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aIns")).Trim).OrderBy(Function(s) s))
+        Assert.Equal({"100001", "200001", "400001"}, tablas(1).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aIns")).Trim).OrderBy(Function(s) s))
+    End Sub
+
+    <Fact>
     Public Sub The_programme_screens_lookup_prints_sale_prices()
         Siembra()
         modStaRep = 1

@@ -17,6 +17,7 @@ Public Class ParametrosTests
                      frm.txtTca.Text = "17.5"
                      Evento(frm.txtTca, "OnLostFocus")
                      frm.chkExhPdp.Checked = True
+                     frm.txtForPdp.Text = "002"
                      frm.GuardarToolStripButton.PerformClick()
                  End Sub))
         frm.Dispose()
@@ -24,15 +25,16 @@ Public Class ParametrosTests
         Assert.Equal(17.5D, CDec(drPrm("OpePrm_Tca")))
         Assert.Equal("002", CStr(drPrm("OpePrm_Alv")))
         Assert.Equal("1", Mid(CStr(drPrm("OpePrm_VecFac")), 29, 1))
+        Assert.Equal("002", CStr(drPrm("OpePrm_ForPdp")))
         Dim strVistos As New List(Of String)
         frm = New frmPdp_ManParametros
         Assert.Single(Responde(Sub() frm.ShowDialog(),
                  Sub(f)
-                     strVistos.AddRange({frm.txtTca.Text, frm.txtAlmVta.Text, frm.lblAlmVta.Text, CStr(frm.chkExhPdp.Checked)})
+                     strVistos.AddRange({frm.txtTca.Text, frm.txtAlmVta.Text, frm.lblAlmVta.Text, CStr(frm.chkExhPdp.Checked), frm.txtForPdp.Text})
                      frm.Close()
                  End Sub))
         frm.Dispose()
-        Assert.Equal({"17.5000", "002", "COCINA FRIA", "True"}, strVistos.ToArray())
+        Assert.Equal({"17.5000", "002", "COCINA FRIA", "True", "002"}, strVistos.ToArray())
         Dim log = Consulta("SELECT SegBitacora_Tip FROM SegBitacora WHERE SegBitacora_Act LIKE 'Modificación parámetros%'", modstrCnnBDSEG)
         Assert.Equal("M", log.Rows(0)(0))
     End Sub

@@ -497,6 +497,9 @@ Public Class RecetasTests
     <Fact>
     Public Sub Copying_a_recipe_takes_its_lines_under_a_new_key()
         Siembra()
+        ' 10% waste on the two basics, none stored on the cook's line: the copy keeps it empty.
+        Ejecuta("UPDATE OpeCdx SET OpeCdx_Pde = 10 WHERE OpeCdx_Cve = '500001' AND OpeCdx_Ins LIKE '4%';" &
+                "UPDATE OpeCdx SET OpeCdx_Pde = NULL WHERE OpeCdx_Cve = '500001' AND OpeCdx_Ins = '200001'")
         Dim frm = Receta()
         Try
             frm.mnuDupRec.PerformClick()
@@ -508,7 +511,7 @@ Public Class RecetasTests
                      End Sub)
             Assert.Equal("PASTEL", frm.txtDes.Text)
             Assert.Equal("3", frm.lblReg.Text)
-            Assert.Equal("46.5000", frm.lblCtoUni.Text)
+            Assert.Equal("49.1500", frm.lblCtoUni.Text)     ' 2 × 5.5 × 1.1 + 15.5 × 1.1 + 20
             frm.grdCdx.CurrentRowIndex = 1      ' the cream, from 1 to 3
             Evento(frm.grdCdx)
             frm.txtVol.Text = "3"
@@ -521,6 +524,7 @@ Public Class RecetasTests
         Assert.Equal("PASTEL CHICO", CStr(Valor("SELECT OpeRec_Des FROM OpeRec WHERE OpeRec_Cve = '500020'")).Trim)
         Assert.Equal(3, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '500020'").Rows.Count)
         Assert.Equal(3D, CDec(Valor("SELECT OpeCdx_Vol FROM OpeCdx WHERE OpeCdx_Cve = '500020' AND OpeCdx_Ins = '400002'")))
+        Assert.IsType(Of DBNull)(Valor("SELECT OpeCdx_Pde FROM OpeCdx WHERE OpeCdx_Cve = '500020' AND OpeCdx_Ins = '200001'"))
         Assert.Equal(3, Consulta("SELECT * FROM OpeCdx WHERE OpeCdx_Cve = '500001'").Rows.Count)
     End Sub
 
