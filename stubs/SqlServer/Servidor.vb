@@ -21,6 +21,8 @@ Module Servidor
     End Sub
 
     Private Sub Atender(cli As TcpClient)
+        ' Each packet goes out at once: a header and its body written apart would wait out the client's delayed ACK.
+        cli.NoDelay = True
         Dim ses As New Sesion(cli.GetStream())
         Try
             ses.Ciclo()
